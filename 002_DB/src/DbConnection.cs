@@ -1,0 +1,82 @@
+using System;
+using System.Data;
+using System.Data.SqlClient;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using DB;
+
+namespace DB
+{
+    /// <summary>
+    /// 数据库连接
+    /// </summary>
+    public class DbConnection
+    {
+        private SqlConnection _Connect;
+        private string _instance;
+        private string m_LastError;
+
+        public static string ConnString = My.MySettingsProperty.Settings.MSsql_conn2;
+
+        public DbConnection(string cstring)
+        {
+            if (Operators.CompareString(cstring, "", false) != 0)
+                ConnString = cstring;
+            else
+                ConnString = My.MySettingsProperty.Settings.MSsql_conn2;
+        }
+
+        /// <summary>
+        /// 返回一个连接对象
+        /// </summary>
+        public SqlConnection ConnObj
+        {
+            get
+            {
+                if (_Connect is null)
+                {
+                    try
+                    {
+                        _Connect = new SqlConnection(ConnString);
+                    }
+                    catch (Exception ex)
+                    {
+                    }
+                }
+
+                return _Connect;
+            }
+        }
+
+        /// <summary>
+        /// 连接数据库
+        /// </summary>
+        public bool Connect()
+        {
+            m_LastError = "";
+            try
+            {
+                if (!(ConnObj.State == ConnectionState.Open))
+                    ConnObj.Open();
+
+                return true;
+            }
+            catch (Exception ex)
+            {
+                m_LastError = "数据库连接错误：" + ex.Message;
+                return false;
+            }
+        }
+
+        /// <summary>
+        /// 返回上次错误信息
+        /// </summary>
+        public string LastError
+        {
+            get
+            {
+                return m_LastError;
+            }
+        }
+    }
+}
