@@ -52,7 +52,7 @@ Public Class datagridA
 
     End Property
 
-    Public Property InfoTable() As DataTable
+    Public Property info() As DataTable
 
         Get
             Return _info
@@ -208,7 +208,7 @@ Public Class datagridA
 
     End Property
 
-    Public Property LoadedData() As DataSet
+    Public Property dat() As DataSet
         Get
 
             If IsNothing(_dat) Then
@@ -1986,10 +1986,10 @@ Public Class datagridA
         Next
 
 
-        deletetable(LoadedData, dataname)
-        LoadedData.Tables.Add(dsty1)
+        deletetable(dat, dataname)
+        dat.Tables.Add(dsty1)
 
-        dav.DataSource = LoadedData.Tables(dname)
+        dav.DataSource = dat.Tables(dname)
 
 
     End Sub
@@ -2212,7 +2212,7 @@ Public Class datagridA
 
     End Function
 
-    Public Function AddInfoRow(ByVal temp As DataTable, ByVal id As Int16, ByVal fun As String, ByVal bktext As String,
+    Public Function itab(ByVal temp As DataTable, ByVal id As Int16, ByVal fun As String, ByVal bktext As String,
                          ByVal tabfield As String, ByVal showorder As Int16, ByVal i_headtext As String, ByVal i_controltype As String,
                          ByVal i_type As String, ByVal i_long As Int16, ByVal i_align As String, ByVal i_parm As String, ByVal i_visible As Boolean,
                          ByVal i_dataformat As String, ByVal i_cheight As Int16, ByVal i_addspace As Boolean, ByVal i_LF As Boolean,

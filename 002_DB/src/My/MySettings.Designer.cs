@@ -53,4 +53,16 @@ namespace DB.My
             }
         }
     }
+
+    /// <summary>The module behind My.Settings: its Settings property gives MySettings.Default.</summary>
+    internal static class MySettingsProperty
+    {
+        internal static MySettings Settings
+        {
+            get
+            {
+                return MySettings.Default;
+            }
+        }
+    }
 }
