@@ -17,7 +17,8 @@ stubs/sqlserver/start.sh .run/test.db 1433
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passed=0; failed=0
 for dll in 002_DB/tests/bin/Debug/net48/DB.Tests.dll \
-           001_datagrid/tests/bin/Debug/net48/datagrid.Tests.dll; do
+           001_datagrid/tests/bin/Debug/net48/datagrid.Tests.dll \
+           003_JALSAFEN/tests/bin/Debug/net48/App.Tests.dll; do
   xml=".run/$(basename "$dll" .dll).xml"
   rm -f "$xml"
   timeout 900 mono "$runner" "$dll" -noshadow -xml "$xml"

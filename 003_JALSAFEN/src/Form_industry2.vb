@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
-Imports DBOLE.DbBase
-Imports DBOLE.DbConnection
-Imports DBOLE.DataSetReader
+Imports DB.DbBase
+Imports DB.DbConnection
+Imports DB.DataSetReader
 Imports System.Linq.Enumerable
 Imports System.Globalization
 Namespace JALSAFEN
@@ -13,7 +13,7 @@ Public Class Form_industry2
     End Sub
     Private Sub Form_cs2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         gobal.dg.autocenter(Me)
-        gobal.dba = New DBOLE.DbBase(gobal.connstring())
+        gobal.dba = New DB.DbBase(gobal.connstring())
         db1 = madectab("con")
         If db1 Is Nothing Then
 
@@ -41,7 +41,6 @@ Public Class Form_industry2
    
     Public Sub load_datagrid2()
 
-        Dim myConn As New OleDbConnection(DBOLE.DbConnection.ConnString)
         gobal.dba.LoadDSet(gobal.dat, "industry", "select id,industry_name,code from industry order by id", CommandType.Text)
         DataGridView1.DataSource = gobal.dat.Tables("industry")
         DataGridView1.AllowUserToAddRows = False

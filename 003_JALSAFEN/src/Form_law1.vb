@@ -3,7 +3,7 @@ Public Class Form_law1
 
     Private Sub Form_law1_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         '  初始化数据库
-        dba = New DBOLE.DbBase(gobal.connstring)
+        dba = New DB.DbBase(gobal.connstring)
         '定义变量
         Dim dt As DataTable
         Dim dt1 As DataTable

@@ -9,7 +9,7 @@ Public Class Form_linkman
 
         dg.autocenter(Me)
 
-        dba = New DBOLE.DbBase(connstring)
+        dba = New DB.DbBase(connstring)
 
         db1 = madectab("con")
 
@@ -56,7 +56,6 @@ Public Class Form_linkman
         dg.autocenter(Me)
     End Sub
     Sub load_datagrid2()
-        Dim conn As New System.Data.OleDb.OleDbConnection(DBOLE.DbConnection.ConnString)
         ' Ordering by id keeps row order the same across reloads.
         dba.LoadDSet(dat, "linkman", "select * from linkman order by id", CommandType.Text)
         DataGridView1.DataSource = dat.Tables("linkman")

@@ -8,7 +8,7 @@ Public Class Form_memo
 
     Private Sub Form_cs2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dg.autocenter(Me)
-        dba = New DBOLE.DbBase(connstring)
+        dba = New DB.DbBase(connstring)
         db1 = madectab("con")
         ' Without the field definitions the grid and input panel cannot be built, so loading stops
         ' here.
@@ -69,7 +69,6 @@ Public Class Form_memo
         dg.autocenter(Me)
     End Sub
     Sub load_datagrid2()
-        Dim xconn As New System.Data.OleDb.OleDbConnection(DBOLE.DbConnection.ConnString)
 
         If CheckBox1.Checked = True Then
             ' The dates are compared as zero-padded yyyy-MM-dd strings, so text order matches date

@@ -7,7 +7,7 @@ Public Class Form_regeditN
 	Private r As Service1Client = New Service1Client
 	Private Sub Form_regedit_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 		dg.autocenter(Me)
-		gobal.dba = New DBOLE.DbBase(connstring)
+		gobal.dba = New DB.DbBase(connstring)
 		db1 = madectab("con")
         If db1 Is Nothing Then
             MsgBox(dba.StrError)

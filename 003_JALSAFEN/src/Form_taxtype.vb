@@ -1,4 +1,4 @@
-Imports DBOLE
+Imports DB
 Imports System.Data.OleDb
 Namespace JALSAFEN
 Public Class Form_taxtype
@@ -32,7 +32,6 @@ Public Class Form_taxtype
         dg.autocenter(Me)
     End Sub
     Public Sub load_datagrid2()
-        Dim strCon As New OleDb.OleDbConnection(DbConnection.ConnString)
         dba.LoadDSet(dat, "taxtype", "select id,taxtype_name,code from tax_type order by id", CommandType.Text)
         DataGridView1.DataSource = dat.Tables("taxtype")
         DataGridView1.AllowUserToAddRows = False

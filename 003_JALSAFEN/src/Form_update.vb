@@ -1,4 +1,4 @@
-Imports DBOLE
+Imports DB
 Imports chndate
 Imports datagrid
 

@@ -39,7 +39,7 @@ Public Class form_message
 
         ' Replaces the shared gobal.dba; the snooze and stop handlers run their updates through
         ' it.
-        gobal.dba = New DBOLE.DbBase(gobal.connstring)
+        gobal.dba = New DB.DbBase(gobal.connstring)
         ' Times come back as HH:mm text, so the labels show no date.
         dt = gobal.dba.Loadtable("select zsubject,format(mdate,'HH:mm') as mdate,format(edate,'HH:mm') as edate from zmemo where id =" & memoid, CommandType.Text)
         If dt.Rows.Count > 0 Then

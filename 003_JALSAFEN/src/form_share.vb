@@ -8,7 +8,7 @@ Public Class Form_share
     Dim db1 As New DataTable
     Private Sub Form_share_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dg.autocenter(Me)
-        dba = New DBOLE.DbBase(connstring)
+        dba = New DB.DbBase(connstring)
         db1 = madectab("con")
         If db1 Is Nothing Then
             MsgBox(dba.StrError)
@@ -113,7 +113,6 @@ Public Class Form_share
     End Sub
     Public Sub load_datagrid2()
         Dim i As Integer
-        Dim conn As New System.Data.OleDb.OleDbConnection(DBOLE.DbConnection.ConnString)
         dba.LoadDSet(dat, "share", "select * from share order by id", CommandType.Text)
         For i = 0 To dat.Tables("share").Rows.Count - 1
             dat.Tables("SHARE").Rows(i)("CH") = False

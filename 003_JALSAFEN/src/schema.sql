@@ -78,7 +78,8 @@ create table cuser (
     email nvarchar(60),
     industry nvarchar(100),
     region nvarchar(100),
-    pwd nvarchar(60)
+    pwd nvarchar(60),
+    oldpwd nvarchar(60)
 );
 create table share (
     id int IDENTITY(1,1) PRIMARY KEY,

@@ -1,0 +1,12 @@
+' The program's main window, started as My.MyApplication starts it.
+Public Class StartTests
+    <Fact>
+    Public Sub MainWindowOpens()
+        Dim f As New Formmain
+        f.Show()
+        Assert.True(f.Visible)
+        Assert.Equal("正坤税法库", f.Text)
+        Assert.True(IO.File.Exists(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "htmlpage1.htm")))
+        f.Close()
+    End Sub
+End Class
