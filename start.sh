@@ -10,5 +10,6 @@ if [ -z "${DISPLAY:-}" ]; then
   pgrep -x Xvfb >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; }
 fi
 stubs/sqlserver/start.sh "$root/.run/jalsafen.db" 1433
+stubs/service1/start.sh "$root/.run/service1" 8733
 export MONO_IOMAP=all
 cd "$out" && exec mono JALSAFEN.exe "$@"

@@ -13,6 +13,10 @@ fi
 pkill -f "sqlserver.dll --port 1433" 2>/dev/null; sleep 0.5
 rm -f .run/test.db*
 stubs/sqlserver/start.sh .run/test.db 1433
+# The web service stand-in on 127.0.0.1:8733.
+pkill -f "service1.exe --port 8733" 2>/dev/null; sleep 0.5
+rm -rf .run/service1-test
+stubs/service1/start.sh .run/service1-test 8733
 
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passed=0; failed=0
@@ -31,5 +35,6 @@ for dll in 002_DB/tests/bin/Debug/net48/DB.Tests.dll \
   fi
 done
 pkill -f "sqlserver.dll --port 1433" 2>/dev/null
+pkill -f "service1.exe --port 8733" 2>/dev/null
 echo "$passed passed, $failed failed"
 [ "$failed" -eq 0 ]
