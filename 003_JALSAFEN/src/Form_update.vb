@@ -133,15 +133,15 @@ Public Class Form_update
                     dt = srv1.Getlaw_detail(dat.Tables("laws").Rows(i).Item("id"))
                     content = dt.Rows(0).Item("content")
                     content = content.Replace("'", """")
-                    ' Dates go in #-delimited literals in the text from SqlDate.
+                    ' Dates go in quoted literals in the text from SqlDate.
                     If dba.ExecuteNonQuery("insert into law(sid,title,docnum,publishdept,publishdate,pubLish_time,taxtype,industry,region,valid,content,ifof) values(" _
                                            & CLng(dt.Rows(0).Item("id")) _
                                            & ",'" & SqlText(dt.Rows(0).Item("title")) _
                                            & "','" & SqlText(dt.Rows(0).Item("docnum")) _
                                            & "','" & SqlText(dt.Rows(0).Item("publishdept")) _
-                                           & "',#" & SqlDate(dt.Rows(0).Item("publishdate")) _
-                                           & "#,#" & SqlDate(dt.Rows(0).Item("publish_time")) _
-                                           & "#,'" & SqlText(dt.Rows(0).Item("taxtype")) _
+                                           & "','" & SqlDate(dt.Rows(0).Item("publishdate")) _
+                                           & "','" & SqlDate(dt.Rows(0).Item("publish_time")) _
+                                           & "','" & SqlText(dt.Rows(0).Item("taxtype")) _
                                            & "','" & SqlText(dt.Rows(0).Item("industry")) _
                                            & "','" & SqlText(dt.Rows(0).Item("industry")) _
                                            & "','" & SqlText(dt.Rows(0).Item("valid")) _

@@ -328,8 +328,8 @@ Partial Public Class Formmain
     End Sub
 
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
-        ' workpath is only assigned here, so the first visit asks for a folder. CreateDirectory
-        ' does nothing if the folder already exists.
+        ' workpath is read back from info_user at load and set here on the first visit, which asks
+        ' for a folder. CreateDirectory does nothing if the folder already exists.
         If workpath Is Nothing Then
             If MessageBox.Show("请建立并配置一个文件夹!是否继续？", "", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                 Dim folder As New FolderBrowserDialog
@@ -367,7 +367,7 @@ Partial Public Class Formmain
         End If
     End Sub
 
-    Private Sub cback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cback.Click
         Dim str As String
         ' The first column header holds the folder currently listed, and workpath is the top of
         ' the tree. Going back from workpath is refused.
@@ -382,7 +382,7 @@ Partial Public Class Formmain
         list(ListView1, str)
     End Sub
 
-    Private Sub cdelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cdelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cdelete.Click
         If ListView1.SelectedItems.Count = 0 Then
         Else
             Dim p As String = ListView1.Columns(0).Text
@@ -404,7 +404,7 @@ Partial Public Class Formmain
         add_file(ListView1)
     End Sub
 
-    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         Dim p As String
         If ListView1.SelectedItems Is Nothing Then
         Else
@@ -429,19 +429,19 @@ Partial Public Class Formmain
         End If
     End Sub
 
-    Private Sub ccreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ccreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ccreate.Click
         create_directory(ListView1)
     End Sub
 
-    Private Sub 添加文件ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 添加文件ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cadd_file.Click
         add_file(ListView1)
     End Sub
 
-    Private Sub 删除文件ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 删除文件ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cdele_file.Click
         dele_file(ListView1)
     End Sub
 
-    Private Sub 移动文件ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 移动文件ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmove_file.Click
 
         move_file(ListView1)
     End Sub
@@ -459,7 +459,7 @@ Partial Public Class Formmain
         End If
     End Sub
 
-    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
         '开始搜索
         Dim dir As String = "e:\work"
         If workpath IsNot Nothing Then dir = workpath
@@ -544,7 +544,7 @@ Partial Public Class Formmain
         End If
     End Sub
 
-    Private Sub Cfiles_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub Cfiles_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Cfiles.Opening
         ' Every item is disabled first, then only those valid for the clicked spot are enabled. A
         ' blank area allows create, add and find, plus back unless already at workpath. A file
         ' allows delete and move, and a folder allows delete and open.
@@ -579,7 +579,7 @@ Partial Public Class Formmain
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cfind.Click
         Label10.Text = "文件夹搜索"
         Panel16.Visible = True
         If RadioButton1.Visible = True Then
@@ -589,12 +589,241 @@ Partial Public Class Formmain
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles copen_dir.Click
         Dim str As String
         str = ListView1.Columns(0).Text
         str = str & "\" & ListView1.SelectedItems(0).SubItems(0).Text
         ' Process.Start on a folder path opens it in the shell's file window.
         Process.Start(str)
+    End Sub
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        dba = New DB.DbBase(connstring)
+        SetBackColor(Color.White)
+        loadad()
+        ToolStripStatusLabel1.Text = ""
+
+        Me.Text = My.Settings.softname
+
+        SetBackColor(Color.White)
+
+        Dim str As String = "select top 1 sv from info_user where lower(fmodule)='folder' and lower(nr)='path'"
+        workpath = dba.ExecuteScalar(str, CommandType.Text)
+
+        memo.Interval = 60000
+        memo.Start()
+    End Sub
+
+    Public Sub SetBackColor(ByVal BackColor As Color)
+        For Each item As Control In Me.Controls
+            If TypeOf item Is MdiClient Then
+                item.BackColor = BackColor
+                ' No window is opened as an MDI child. Mono draws the MDI client area over the
+                ' docked panels, so it is hidden there.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then item.Visible = False
+            End If
+        Next
+
+    End Sub
+
+    Private Sub mainpage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新建NToolStripButton.Click
+        Panel_M_1.Visible = False
+        Panel_M_2.Visible = False
+        Panel_M_3.Visible = True
+
+        WebBrowser1.Navigate("http://v3.taxlib.example/index.html")
+
+        WebBrowser1.Show()
+    End Sub
+
+    Private Sub 保存SToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 保存SToolStripButton.Click
+
+        WebBrowser1.GoBack()
+
+    End Sub
+
+    Private Sub 打印PToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 打印PToolStripButton.Click
+
+        WebBrowser1.GoForward()
+
+    End Sub
+
+    Private Sub WebBrowser1_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles WebBrowser1.NewWindow
+        e.Cancel = True      '关键代码，注销新窗口的打开。
+        WebBrowser1.Navigate(WebBrowser1.Document.Url)
+    End Sub
+
+    Private Sub 国税网站ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles URL_gjs.Click, url_gds.Click, url_hg.Click, url_cz.Click
+        Dim url As String = ""
+
+        Select Case sender.name.ToString.ToLower
+            Case "url_gjs"
+                url = "http://www.chinatax.gov.cn/n8136506/index.html"
+            Case "url_gds"
+                url = "http://portal.gd-n-tax.gov.cn/portal/site/site/portal/gd/index.jsp"
+            Case "url_cz"
+                url = "http://www.mof.gov.cn/"
+            Case "url_hg"
+                url = "http://www.customs.gov.cn/publish/portal0/"
+        End Select
+
+        WebBrowser1.Navigate(url)
+        WebBrowser1.Refresh()
+    End Sub
+
+    Private Sub 帮助LToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 帮助LToolStripButton.Click
+        Dim f As New Form_update
+        f.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+        Dim f As New Form_regeditN
+        f.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripSplitButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripSplitButton2.Click
+        With My.Application.Info
+            MessageBox.Show(My.Settings.softname & vbCrLf & .Title & " " & .Version.ToString & vbCrLf & .Copyright, "帮助", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End With
+    End Sub
+
+    Sub loadad()
+        Dim s As String = dba.ExecuteScalar("select filename from ad where adtype = 1 order by id desc,pid desc", CommandType.Text)
+        If Not IsNothing(s) Then
+            Dim imagPath As String = adfile(s)
+
+            If imagPath IsNot Nothing AndAlso System.IO.File.Exists(imagPath) Then
+                Dim bm1 As Bitmap = New Bitmap(imagPath)
+                Dim img As Image = Image.FromFile(imagPath)
+                piccenter(PictureBox1, bm1)
+            End If
+        End If
+
+
+        s = dba.ExecuteScalar("select filename from ad where adtype = 2 order by id desc,pid desc", CommandType.Text)
+        If Not IsNothing(s) Then
+            Dim imagPath As String = adfile(s)
+
+            If imagPath IsNot Nothing AndAlso System.IO.File.Exists(imagPath) Then
+                Dim bm1 As Bitmap = New Bitmap(imagPath)
+                Dim img As Image = Image.FromFile(imagPath)
+                piccenter(PictureBox2, bm1)
+            End If
+        End If
+
+        Dim dz As New ServiceReference2.Service1Client()
+        Dim t As DataTable
+        t = dz.GetAdTable(1)
+        If Not IsNothing(t) Then
+            If 0 = dba.ExecuteScalar("select count(*) from ad where pid = " & t.Rows(0).Item("id"), CommandType.Text) Then
+
+                Dim data As Byte() = dz.GetAd(1)
+                Dim ms As New IO.MemoryStream(data)
+                Dim bmp As New Bitmap(ms)
+                piccenter(PictureBox1, bmp)
+                Dim imagPath As String = adfile(t.Rows(0).Item("filename").ToString)
+                If imagPath IsNot Nothing Then
+                    bmp.Save(imagPath)
+                    dba.ExecuteNonQuery("insert into ad(pid,filename,cdate,adtype) values( " & t.Rows(0).Item("id") & ",'" & t.Rows(0).Item("filename").ToString.Replace("'", "''") & "',#" & Now.Date.ToString & "#," & t.Rows(0).Item("adtype") & ")", CommandType.Text)
+                End If
+            End If
+        End If
+
+        t = dz.GetAdTable(2)
+        If Not IsNothing(t) Then
+            If 0 = dba.ExecuteScalar("select count(*) from ad where pid = " & t.Rows(0).Item("id"), CommandType.Text) Then
+
+                Dim data As Byte() = dz.GetAd(2)
+                Dim ms As New IO.MemoryStream(data)
+                Dim bmp As New Bitmap(ms)
+
+                piccenter(PictureBox2, bmp)
+                Dim imagPath As String = adfile(t.Rows(0).Item("filename").ToString)
+                If imagPath IsNot Nothing Then
+                    bmp.Save(imagPath)
+                    dba.ExecuteNonQuery("insert into ad(pid,filename,cdate,adtype) values( " & t.Rows(0).Item("id") & ",'" & t.Rows(0).Item("filename").ToString.Replace("'", "''") & "',#" & Now.Date.ToString & "#," & t.Rows(0).Item("adtype") & ")", CommandType.Text)
+                End If
+            End If
+        End If
+    End Sub
+    Private Function adfile(ByVal name As String) As String
+        Dim folder As String = IO.Path.GetFullPath(Application.StartupPath.ToString & "\AD\")
+        Dim full As String
+        Try
+            full = IO.Path.GetFullPath(folder & name)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+        If full.Length <= folder.Length OrElse Not full.StartsWith(folder, StringComparison.OrdinalIgnoreCase) Then
+            Return Nothing
+        End If
+        Return full
+    End Function
+    Sub piccenter(ByVal pic As PictureBox, ByVal bm As Bitmap)
+
+        pic.BackgroundImage = bm
+
+        pic.BackgroundImageLayout = ImageLayout.Stretch
+
+        pic.Image = bm
+
+        pic.Size = bm.Size
+        pic.Height = pic.Parent.Height
+        If PictureBox1.Height > bm.Height Then
+            pic.Parent.Height = bm.Height
+        End If
+        pic.Location = New Point(CInt((pic.Parent.Width - pic.Width) / 2), 0)
+
+    End Sub
+    Private Sub Panel1_3_2_2_bottom_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel1_3_2_2_bottom.SizeChanged
+        PictureBox1.Location = New Point(CInt((PictureBox1.Parent.Width - PictureBox1.Width) / 2), 0)
+    End Sub
+
+    Private Sub Panel2_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel2.SizeChanged
+        PictureBox2.Location = New Point(CInt((PictureBox2.Parent.Width - PictureBox2.Width) / 2), 0)
+    End Sub
+
+    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
+        Label1.Parent.Visible = False
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim f As New Form_linkman
+        f.ShowDialog()
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim f As New Form_memo
+        f.ShowDialog()
+    End Sub
+
+    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
+        Dim f As New Form_industry2
+        f.ShowDialog()
+    End Sub
+
+    Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button22.Click
+        Dim f As New Form_share
+        f.ShowDialog()
+    End Sub
+
+    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
+        Dim f As New Form_taxtype
+        f.ShowDialog()
+    End Sub
+
+    Private Sub memo_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles memo.Tick
+        '备忘提醒: the memos that are due and not stopped; the reminder shows the first of them.
+        Dim p As New ArrayList
+        p.Add(New SqlClient.SqlParameter("@now", Now))
+        Dim due As DataTable = dba.LoadDateSet("select id from zmemo where mdate <= @now and (nme is null or nme = 0) order by mdate", p, CommandType.Text).Tables(0)
+        If due.Rows.Count > 0 And existmemform = 0 Then
+            memnum = due.Rows.Count
+            memoid = due.Rows(0)("id")
+            existmemform = 1
+            Dim f As New form_message
+            f.Show()
+        End If
     End Sub
 End Class
 End Namespace

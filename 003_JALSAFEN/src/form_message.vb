@@ -12,12 +12,12 @@ Public Class form_message
         ' becomes 09:05–10:05.
         t = t.AddMinutes(5)
 
-        gobal.dba.ExecuteNonQuery("update zmemo set mdate = #" & t.ToString & "# where id =" & memoid, CommandType.Text)
+        gobal.dba.ExecuteNonQuery("update zmemo set mdate = '" & t.ToString & "' where id =" & memoid, CommandType.Text)
         er = gobal.dba.ExecuteScalar("select Edate from zmemo where id =  " & memoid, CommandType.Text)
         t = CDate(er)
         t = t.AddMinutes(5)
 
-        gobal.dba.ExecuteNonQuery("update zmemo set Edate = #" & t.ToString & "# where id =" & memoid, CommandType.Text)
+        gobal.dba.ExecuteNonQuery("update zmemo set Edate = '" & t.ToString & "' where id =" & memoid, CommandType.Text)
         gobal.existmemform = 0
         Me.Close()
         Me.Dispose()
