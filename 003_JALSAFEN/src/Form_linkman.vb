@@ -39,7 +39,7 @@ Public Class Form_linkman
 
         madectab = dg.createctab(dname)
 
-        madectab = dg.itab(madectab, 255, "linkman", "", "id", 10, "ID", "textbox", "int", 4, 7, "", False, "", 18, False, False, False, True, "", False, 1, 15, True, False, False, False, "textbox", 10, 220, True)
+        madectab = dg.itab(madectab, 255, "linkman", "", "id", 10, "ID", "textbox", "int", 4, 7, "", False, "", 18, False, False, False, True, "", False, 15, 15, True, False, False, False, "textbox", 10, 220, True)
         madectab = dg.itab(madectab, 256, "linkman", "", "company", 20, "公司名称", "textbox", "String", 30, 1, "", True, "", 18, False, False, True, True, "", False, 80, 40, True, True, True, True, "textbox", 20, 220, True)
         madectab = dg.itab(madectab, 257, "linkman", "", "xingmin", 30, "姓名", "textbox", "String", 6, 1, "", True, "", 18, False, False, True, True, "", False, 50, 40, True, True, False, True, "textbox", 20, 100, True)
         madectab = dg.itab(madectab, 258, "linkman", "", "mobile", 40, "手机", "textbox", "String", 11, 1, "", True, "", 18, False, False, True, True, "", False, 80, 40, True, True, False, True, "textbox", 20, 100, True)

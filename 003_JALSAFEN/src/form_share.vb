@@ -129,7 +129,9 @@ Public Class Form_share
         Dim dd As DataTable
         If DataGridView1.CurrentRow IsNot Nothing AndAlso IsDBNull(DataGridView1.CurrentRow.Cells.Item("id").Value) = False Then
             dd = dba.Loadtable("select * from share where id = " & DataGridView1.CurrentRow.Cells.Item("id").Value, CommandType.Text)
-            dg.listgroup2012(dd, Panel1, db1, "D")
+            dg.listgroup2012(dd, Panel1, db1, "E")
+            Button1.Tag = 2
+            Button1.Text = "本地保存"
         End If
     End Sub
 

@@ -14,7 +14,7 @@ Public Class ServiceTests
         Assert.Equal("注册本地信息", f.Button1.Text)
         f.Button1.PerformClick()
         Dim text = Sub(field As String, value As String) dg.getcontrol(f.Panel1, field, "T", 3).Text = value
-        Using boxes As New Boxes
+        Using boxes As New Modals
             text("uname", "zhang") : text("email", "z@x.cn") : text("pwd", "a1") : text("pwd2", "b2")
             f.Button1.PerformClick()
             Assert.Contains("二次密码不一致", boxes.All)
@@ -34,7 +34,7 @@ Public Class ServiceTests
     Public Sub VerifyUserRefusesALocalUser()
         Db().ExecuteNonQuery("delete from cuser")
         dba.ExecuteNonQuery("insert into cuser (uname,pwd) values('zhang','" & getmd52("a1") & "')")
-        Using boxes As New Boxes
+        Using boxes As New Modals
             Assert.False(Module1.Verify_User())
             Assert.Contains("用户验证失败", boxes.All)
         End Using
@@ -48,7 +48,7 @@ Public Class ServiceTests
         Dim f As New Form_share
         f.Show()
         dat.Tables("share").Rows(0)("ch") = True
-        Using boxes As New Boxes
+        Using boxes As New Modals
             f.Button2.PerformClick()
             Assert.Equal("上传完成！", boxes.All)
         End Using

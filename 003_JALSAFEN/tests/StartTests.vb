@@ -1,3 +1,6 @@
+' The tests share the program's global state (gobal) and its database, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' The program's main window, started as My.MyApplication starts it.
 Public Class StartTests
     <Fact>
