@@ -83,7 +83,7 @@ create table cuser (
 );
 create table share (
     id int IDENTITY(1,1) PRIMARY KEY,
-    ch bit,
+    ch bit DEFAULT 0,
     title nvarchar(500),
     docnum nvarchar(250),
     publishdept nvarchar(10),

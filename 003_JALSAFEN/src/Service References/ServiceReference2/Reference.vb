@@ -43,40 +43,52 @@ Namespace JALSAFEN.ServiceReference2
             MyBase.New()
         End Sub
 
+        ' Under Mono a call made on a thread with the Windows Forms synchronization context now and
+        ' then waits for a reply that never comes until it times out; the call runs without it.
+        Private Function Run(Of T)(ByVal request As System.Func(Of T)) As T
+            Dim context = System.Threading.SynchronizationContext.Current
+            System.Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+            Try
+                Return request()
+            Finally
+                System.Threading.SynchronizationContext.SetSynchronizationContext(context)
+            End Try
+        End Function
+
         Public Function GetAdTable(ByVal adtype As Integer) As System.Data.DataTable Implements IService1.GetAdTable
-            Return MyBase.Channel.GetAdTable(adtype)
+            Return Run(Function() MyBase.Channel.GetAdTable(adtype))
         End Function
 
         Public Function GetAd(ByVal adtype As Integer) As Byte() Implements IService1.GetAd
-            Return MyBase.Channel.GetAd(adtype)
+            Return Run(Function() MyBase.Channel.GetAd(adtype))
         End Function
 
         Public Function GetUsers_ByUname(ByVal uname As String) As System.Data.DataTable Implements IService1.GetUsers_ByUname
-            Return MyBase.Channel.GetUsers_ByUname(uname)
+            Return Run(Function() MyBase.Channel.GetUsers_ByUname(uname))
         End Function
 
         Public Function Register_User(ByVal dt As System.Data.DataTable) As Boolean Implements IService1.Register_User
-            Return MyBase.Channel.Register_User(dt)
+            Return Run(Function() MyBase.Channel.Register_User(dt))
         End Function
 
         Public Function chang_pwd(ByVal dt As System.Data.DataTable) As Boolean Implements IService1.chang_pwd
-            Return MyBase.Channel.chang_pwd(dt)
+            Return Run(Function() MyBase.Channel.chang_pwd(dt))
         End Function
 
         Public Function GetIndustry(ByVal type As Integer) As System.Data.DataTable Implements IService1.GetIndustry
-            Return MyBase.Channel.GetIndustry(type)
+            Return Run(Function() MyBase.Channel.GetIndustry(type))
         End Function
 
         Public Function GetlawB(ByVal begindate As String, ByVal enddate As String) As System.Data.DataTable Implements IService1.GetlawB
-            Return MyBase.Channel.GetlawB(begindate, enddate)
+            Return Run(Function() MyBase.Channel.GetlawB(begindate, enddate))
         End Function
 
         Public Function Getlaw_detail(ByVal id As Integer) As System.Data.DataTable Implements IService1.Getlaw_detail
-            Return MyBase.Channel.Getlaw_detail(id)
+            Return Run(Function() MyBase.Channel.Getlaw_detail(id))
         End Function
 
         Public Function Set_share(ByVal dt As System.Data.DataTable) As Boolean Implements IService1.Set_share
-            Return MyBase.Channel.Set_share(dt)
+            Return Run(Function() MyBase.Channel.Set_share(dt))
         End Function
     End Class
 End Namespace
