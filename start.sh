@@ -12,4 +12,5 @@ fi
 stubs/sqlserver/start.sh "$root/.run/jalsafen.db" 1433
 stubs/service1/start.sh "$root/.run/service1" 8733
 export MONO_IOMAP=all
+export PATH="$root/stubs/bin:$PATH"
 cd "$out" && exec mono JALSAFEN.exe "$@"
