@@ -2,6 +2,8 @@
 # Builds everything and runs all tests. Usage: ./test.sh
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# As in start.sh: stand-ins for Windows programs the app starts (calc.exe).
+export PATH="$(pwd)/stubs/bin:$PATH"
 dotnet build JALSAFEN.sln -nologo -v q || { echo "0 passed, 1 failed"; exit 1; }
 
 if [ -z "${DISPLAY:-}" ]; then

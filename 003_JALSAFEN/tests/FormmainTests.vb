@@ -211,6 +211,25 @@ Public Class FormmainTests
     End Sub
 
     <Fact>
+    Public Sub CalculatorStartsCalcOnPath()
+        Dim calcs = Function() Process.GetProcesses().Where(Function(p) IO.Path.GetFileName(p.ProcessName) = "xcalc").Select(Function(p) p.Id).ToArray()
+        Dim before = calcs()
+        Dim f = Main()
+        f.Button11.PerformClick()
+        Dim started As Integer() = {}
+        For i = 1 To 50
+            started = calcs().Except(before).ToArray()
+            If started.Length > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        For Each id In started
+            Process.GetProcessById(id).Kill()
+        Next
+        Assert.NotEmpty(started)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ReminderShowsSnoozesAndStops()
         Dim f = Main()
         dba.ExecuteNonQuery("delete from zmemo")
