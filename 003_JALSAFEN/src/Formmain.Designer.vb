@@ -703,7 +703,7 @@ Partial Class Formmain
         '
         Me.RadioButton2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.RadioButton2.AutoSize = True
-        Me.RadioButton2.Location = New System.Drawing.Point(665, 7)
+        Me.RadioButton2.Location = New System.Drawing.Point(405, 7)
         Me.RadioButton2.Name = "RadioButton2"
         Me.RadioButton2.Size = New System.Drawing.Size(50, 21)
         Me.RadioButton2.TabIndex = 3
@@ -715,7 +715,7 @@ Partial Class Formmain
         Me.RadioButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.RadioButton1.AutoSize = True
         Me.RadioButton1.Checked = True
-        Me.RadioButton1.Location = New System.Drawing.Point(612, 7)
+        Me.RadioButton1.Location = New System.Drawing.Point(352, 7)
         Me.RadioButton1.Name = "RadioButton1"
         Me.RadioButton1.Size = New System.Drawing.Size(50, 21)
         Me.RadioButton1.TabIndex = 2
@@ -730,7 +730,7 @@ Partial Class Formmain
         Me.Button20.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
         Me.Button20.Image = My.Resources.Resources.Search1
         Me.Button20.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button20.Location = New System.Drawing.Point(715, 5)
+        Me.Button20.Location = New System.Drawing.Point(455, 5)
         Me.Button20.Name = "Button20"
         Me.Button20.Size = New System.Drawing.Size(29, 23)
         Me.Button20.TabIndex = 1
@@ -745,7 +745,7 @@ Partial Class Formmain
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TextBox7.Location = New System.Drawing.Point(15, 6)
         Me.TextBox7.Name = "TextBox7"
-        Me.TextBox7.Size = New System.Drawing.Size(590, 23)
+        Me.TextBox7.Size = New System.Drawing.Size(330, 23)
         Me.TextBox7.TabIndex = 0
         '
         'Panel14

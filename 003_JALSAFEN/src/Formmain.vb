@@ -477,8 +477,7 @@ Partial Public Class Formmain
 
             If dds.Length > 0 Then
                 p = dds(0).Parent.FullName
-                ' This keeps the part after the last "\", so "D:\w\a\b" gives "b".
-                fp = dds(0).FullName.Substring(dds(0).FullName.LastIndexOf("\") + 1)
+                fp = dds(0).Name
                 list(ListView1, p)
                 Dim n As Integer
                 For n = 0 To ListView1.Items.Count - 1
@@ -497,7 +496,7 @@ Partial Public Class Formmain
             fis = di.GetFiles(TextBox7.Text, System.IO.SearchOption.AllDirectories)
             If fis.Length > 0 Then
                 p = fis(0).Directory.FullName
-                fp = fis(0).FullName.Substring(fis(0).FullName.LastIndexOf("\") + 1)
+                fp = fis(0).Name
                 list(ListView1, p)
                 Dim n As Integer
                 For n = 0 To ListView1.Items.Count - 1
@@ -521,7 +520,7 @@ Partial Public Class Formmain
                 Dim n As Integer
                 Dim i As Integer
                 For n = 0 To fis.Length - 1
-                    fp = fis(n).FullName.Substring(fis(n).FullName.LastIndexOf("\") + 1)
+                    fp = fis(n).Name
                     If fp.IndexOf(TextBox7.Text) > -1 Then
                         p = fis(n).Directory.FullName
                         list(ListView1, p)

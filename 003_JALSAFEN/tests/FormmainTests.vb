@@ -194,19 +194,29 @@ Public Class FormmainTests
         Dim f = Main()
         f.Button9.PerformClick()
         f.Button18.PerformClick()
+        For Each c As Control In {f.TextBox7, f.RadioButton1, f.RadioButton2, f.Button20}
+            Assert.True(f.SplitContainer1.Panel2.ClientRectangle.Contains(c.Bounds), c.Name & " " & c.Bounds.ToString)
+        Next
+        Dim marked = Function() f.ListView1.Items.Cast(Of ListViewItem).Where(Function(i) i.BackColor = Color.LightSteelBlue).Select(Function(i) i.Text).ToArray()
         f.RadioButton1.Checked = True
         f.TextBox7.Text = "report.txt"
         f.Button20.PerformClick()
         Assert.EndsWith("docs", f.ListView1.Columns(0).Text)
+        Assert.Equal({"report.txt"}, marked())
         f.ListView1.Items.Clear()
         f.RadioButton2.Checked = True
         f.TextBox7.Text = "port"
         f.Button20.PerformClick()
-        Assert.Equal(Color.LightSteelBlue, f.ListView1.Items(0).BackColor)
+        Assert.Equal({"report.txt"}, marked())
+        f.ListView1.Items.Clear()
+        f.TextBox7.Text = "deep"
+        f.Button20.PerformClick()
+        Assert.Empty(marked())
         f.cfind.PerformClick()
         f.TextBox7.Text = "docs"
         f.Button20.PerformClick()
         Assert.EndsWith("deep", f.ListView1.Columns(0).Text)
+        Assert.Equal({"docs"}, marked())
         f.Close()
     End Sub
 
