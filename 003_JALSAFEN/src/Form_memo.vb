@@ -90,17 +90,25 @@ Public Class Form_memo
     End Function
 
     Sub savecontrol()
-        For i As Integer = 0 To dat.Tables("linkman").Rows.Count - 1
+        For i As Integer = 0 To dat.Tables("zmemo").Rows.Count - 1
             ' Only Added and Modified rows are written; other rows are left as they are.
-            If dat.Tables("linkman").Rows(i).RowState = DataRowState.Added Then
-                dba.ExecuteNonQuery("insert into linkman (company,xingmin,mobile,phone,fax,email,caddr,host)  values('" & sqltext(dat.Tables("linkman").Rows(i).Item("company")) & "','" & sqltext(dat.Tables("linkman").Rows(i).Item("xingmin")) & "','" & sqltext(dat.Tables("linkman").Rows(i).Item("mobile")) & "','" & sqltext(dat.Tables("linkman").Rows(i).Item("phone")) & "','" & sqltext(dat.Tables("linkman").Rows(i).Item("fax")) & "','" & sqltext(dat.Tables("linkman").Rows(i).Item("email")) & "','" & sqltext(dat.Tables("linkman").Rows(i).Item("caddr")) & "','" & sqltext(dat.Tables("linkman").Rows(i).Item("host")) & "')", CommandType.Text)
-            ElseIf dat.Tables("linkman").Rows(i).RowState = DataRowState.Modified Then
-                dba.ExecuteNonQuery("update linkman set company = '" & sqltext(dat.Tables("linkman").Rows(i).Item("company")) & "',xingmin = '" & sqltext(dat.Tables("linkman").Rows(i).Item("xingmin")) & "',mobile = '" & sqltext(dat.Tables("linkman").Rows(i).Item("mobile")) & "',phone = '" & sqltext(dat.Tables("linkman").Rows(i).Item("phone")) & "',fax = '" & sqltext(dat.Tables("linkman").Rows(i).Item("fax")) & "',email = '" & sqltext(dat.Tables("linkman").Rows(i).Item("email")) & "',caddr = '" & sqltext(dat.Tables("linkman").Rows(i).Item("caddr")) & "',host = '" & sqltext(dat.Tables("linkman").Rows(i).Item("host")) & "' " & _
-                                                       "  where id = " & dat.Tables("linkman").Rows(i).Item("id"), CommandType.Text)
+            If dat.Tables("zmemo").Rows(i).RowState = DataRowState.Added Then
+                dba.ExecuteNonQuery("insert into zmemo (zsubject,mdate,edate,mnote,nme) values(@zsubject,@mdate,@edate,@mnote,@nme)", memoparams(dat.Tables("zmemo").Rows(i)), CommandType.Text)
+            ElseIf dat.Tables("zmemo").Rows(i).RowState = DataRowState.Modified Then
+                dba.ExecuteNonQuery("update zmemo set zsubject = @zsubject,mdate = @mdate,edate = @edate,mnote = @mnote,nme = @nme where id = @id", memoparams(dat.Tables("zmemo").Rows(i)), CommandType.Text)
             End If
         Next
         load_datagrid2()
     End Sub
+
+    Private Function memoparams(ByVal r As DataRow) As ArrayList
+        ' zmemo's columns as parameters, so a date goes as the date the row holds.
+        Dim p As New ArrayList
+        For Each c As String In {"zsubject", "mdate", "edate", "mnote", "nme", "id"}
+            p.Add(New SqlClient.SqlParameter("@" & c, r.Item(c)))
+        Next
+        Return p
+    End Function
 
     Private Sub 删除产品名称ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles user_delete.Click
         If DataGridView1.CurrentRow Is Nothing Then Exit Sub

@@ -81,6 +81,20 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub MemoGridEditIsSavedWithoutContactsTable()
+        Empty("zmemo")
+        dba.ExecuteNonQuery("insert into zmemo (zsubject,mdate,edate,mnote,nme) values('开会','2024-05-01 09:00','2024-05-01 10:00','',0)")
+        If dat.Tables.Contains("linkman") Then dat.Tables.Remove("linkman")
+        Dim m As New Form_memo
+        m.Show()
+        m.CheckBox1.Checked = False
+        m.DataGridView1.Rows(0).Cells("mdate").Value = New Date(2026, 12, 20, 9, 0, 0)
+        m.user_save.PerformClick()
+        Assert.Equal(New Date(2026, 12, 20, 9, 0, 0), dba.ExecuteScalar("select mdate from zmemo"))
+        m.Close()
+    End Sub
+
+    <Fact>
     Public Sub TaxTypesAndIndustriesListAndOnlineUpdateStopsAtSignIn()
         Empty("cuser")
         Empty("tax_type")
