@@ -22,12 +22,15 @@ stubs/service1/start.sh .run/service1-test 8733
 
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passed=0; failed=0
+# A fresh home for Mono's own dialog settings (~/.mono/mwf_config): a file dialog left
+# pointing at a folder that is gone stops at a message box.
+rm -rf .run/home; mkdir -p .run/home
 for dll in 002_DB/tests/bin/Debug/net48/DB.Tests.dll \
            001_datagrid/tests/bin/Debug/net48/datagrid.Tests.dll \
            003_JALSAFEN/tests/bin/Debug/net48/App.Tests.dll; do
   xml=".run/$(basename "$dll" .dll).xml"
   rm -f "$xml"
-  timeout 900 mono "$runner" "$dll" -noshadow -xml "$xml"
+  HOME="$(pwd)/.run/home" timeout 900 mono "$runner" "$dll" -noshadow -xml "$xml"
   if [ -f "$xml" ]; then
     p=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*')
     f=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*')
