@@ -343,7 +343,16 @@ namespace DB
                 return null;
             }
 
-            return Command.ExecuteReader(CommandBehavior.CloseConnection);
+            try
+            {
+                return Command.ExecuteReader(CommandBehavior.CloseConnection);
+            }
+            catch (Exception ex)
+            {
+                _StrError = ex.Message + "\r\n" + ex.StackTrace;
+                Conn.ConnObj.Close();
+                return null;
+            }
         }
 
         /// <summary>

@@ -24,6 +24,7 @@ namespace DB
                 ConnString = cstring;
             else
                 ConnString = My.MySettingsProperty.Settings.MSsql_conn2;
+            _instance = ConnString;
         }
 
         /// <summary>
@@ -37,10 +38,11 @@ namespace DB
                 {
                     try
                     {
-                        _Connect = new SqlConnection(ConnString);
+                        _Connect = new SqlConnection(_instance);
                     }
                     catch (Exception ex)
                     {
+                        throw;
                     }
                 }
 

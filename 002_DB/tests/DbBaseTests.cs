@@ -99,9 +99,10 @@ public class DbBaseTests
     [Fact]
     public void MissingServerGivesConnectionError()
     {
+        var other = new DbBase("");
         var gone = new DbBase("Data Source=127.0.0.1,1;Initial Catalog=DAT;User ID=myuser;password =PASSWORD_PLACEHOLDER;Connect Timeout=2");
         Assert.Null(gone.ExecuteScalar("select 1"));
         Assert.StartsWith("数据库连接错误：", gone.StrError);
-        new DbBase("");
+        Assert.Equal(1, other.ExecuteScalar("select 1"));
     }
 }
