@@ -302,7 +302,7 @@ Public Class datagridA
 
                 field = idb.Rows(i)("tabfield")
 
-                If field.IndexOf("as") > 0 Then field = field.Substring(field.IndexOf("as") + 3)
+                If field.IndexOf(" as ") > 0 Then field = field.Substring(field.IndexOf(" as ") + 4)
                 If field.IndexOf(".") > 0 Then field = field.Substring(field.IndexOf(".") + 1)
 
                 mc = getcontrol(groupbox1, field)
@@ -326,6 +326,7 @@ Public Class datagridA
                 End If
 
             Next
+            iresult = True
         Catch ex As Exception
             MsgBox(ex.Message & "[listgroup2012]")
             _StrError = "[listgroup2012] 表纪录为0：" & ex.Message
@@ -333,7 +334,7 @@ Public Class datagridA
 
         enabledgroupbox2012(groupbox1, IIf(type = "E", True, False))
         groupbox1.visible = True
-
+        Return iresult
     End Function
 
     Public Sub setvalue(ByVal ob As Object, ByVal str As String, Optional ByVal obname As String = "")
@@ -422,19 +423,19 @@ Public Class datagridA
             Case "checkbox"
                 Dim chb As CheckBox
                 chb = ob
-                If Not CBool(str) Or CBool(str) Then
+                If Boolean.TryParse(str, bln) Then
                     chb.Checked = CBool(str)
                 Else
                     chb.Checked = IIf(IIf(Not IsDBNull(str), Val(str), 0) <> 0, True, False)
                 End If
 
-            Case "checkedlistBox"
+            Case "checkedlistbox"
                 bln = False
                 Dim cdk As CheckedListBox
                 cdk = ob
                 bln = False
                 For icount = 0 To cdk.Items.Count - 1
-                    strdata = cdk.SelectedItem.ToString()
+                    strdata = cdk.Items(icount).ToString()
 
                     If strdata.IndexOf(")") > 0 Then strdata = strdata.Substring(1, strdata.IndexOf(")") - 1)
                     If strdata = IIf(Not IsDBNull(str), str, "") Then
@@ -586,8 +587,8 @@ Public Class datagridA
             Dim ws As ImeMode
 
             name = idb.Rows(name_i2).Item("tabfield").ToString.ToLower
-            If name.IndexOf("as") > 0 Then
-                name = name.Substring(name.IndexOf("as") + 3)
+            If name.IndexOf(" as ") > 0 Then
+                name = name.Substring(name.IndexOf(" as ") + 4)
             End If
             If name.IndexOf(".") > 0 Then
                 name = name.Substring(name.IndexOf(".") + 1)
@@ -847,7 +848,7 @@ Public Class datagridA
         getmaxxy = 0
         With Me.panel
             For i = 0 To .Controls.Count - 1
-                If .Controls(i).Location.Y > getmaxxy Then getmaxxy = .Controls(i).Location.Y + .Controls(i).Height
+                If .Controls(i).Location.Y + .Controls(i).Height > getmaxxy Then getmaxxy = .Controls(i).Location.Y + .Controls(i).Height
             Next
         End With
 
@@ -894,7 +895,7 @@ Public Class datagridA
 
             field = _info.Rows(i2)("tabfield").ToString.ToLower
 
-            If field.IndexOf("as") > 0 Then field = field.Substring(field.IndexOf("as") + 3)
+            If field.IndexOf(" as ") > 0 Then field = field.Substring(field.IndexOf(" as ") + 4)
             If field.IndexOf(".") > 0 Then field = field.Substring(field.IndexOf(".") + 1)
 
 
@@ -972,8 +973,8 @@ Public Class datagridA
         For i = 0 To _info.Rows.Count - 1
 
             field = CType(_info.Rows(i).Item("tabfield"), String)
-            If field.IndexOf("as") > 0 Then
-                field = field.Substring(field.IndexOf("as") + 3)
+            If field.IndexOf(" as ") > 0 Then
+                field = field.Substring(field.IndexOf(" as ") + 4)
             End If
             If field.IndexOf(".") > 0 Then
                 field = field.Substring(field.IndexOf(".") + 1)
@@ -1126,8 +1127,8 @@ Public Class datagridA
 
             field = _info.Rows(i)("tabfield")
 
-            If field.IndexOf("as") > 0 Then
-                field = field.Substring(field.IndexOf("as") + 3)
+            If field.IndexOf(" as ") > 0 Then
+                field = field.Substring(field.IndexOf(" as ") + 4)
             End If
             If field.IndexOf(".") > 0 Then
                 field = field.Substring(field.IndexOf(".") + 1)
@@ -1140,8 +1141,8 @@ Public Class datagridA
 
                 Select Case LCase(Trim(_info.Rows(i).Item("i_type")))
                     Case "varchar", "nvarchar", "string"
-                        lsdj = EscapeQuotes(lsdj, m_lasterr)
-                        xm = xm & Trim(field) & "='" & IIf(lsdj = "", "", TruncateToLength(lsdj, _info.Rows(i).Item("i_long"))) & "',"
+                        lsdj = EscapeQuotes(TruncateToLength(lsdj, _info.Rows(i).Item("i_long")), m_lasterr)
+                        xm = xm & Trim(field) & "='" & lsdj & "',"
                     Case "integer", "boolean", "int"
                         xm = xm & Trim(field) & "=" & Val(lsdj) & ","
                     Case "decimal"
@@ -1224,8 +1225,8 @@ Public Class datagridA
                         Else
 
 
-                            lsdj = EscapeQuotes(lsdj, m_lasterr)
-                            shzd = shzd & "'" & IIf(lsdj = "", "", TruncateToLength(lsdj, _info.Rows(icount3).Item("i_long"))) & "',"
+                            lsdj = EscapeQuotes(TruncateToLength(lsdj, _info.Rows(icount3).Item("i_long")), m_lasterr)
+                            shzd = shzd & "'" & lsdj & "',"
                         End If
 
                     Case "int", "integer", "decimal", "boolean"
@@ -1362,7 +1363,7 @@ Public Class datagridA
 
             field = _info.Rows(i)("tabfield")
 
-            If field.IndexOf("as") > 0 Then field = field.Substring(field.IndexOf("as") + 3)
+            If field.IndexOf(" as ") > 0 Then field = field.Substring(field.IndexOf(" as ") + 4)
             If field.IndexOf(".") > 0 Then field = field.Substring(field.IndexOf(".") + 1)
 
             obX = getcontrol(groupbox1, field)
@@ -1444,7 +1445,7 @@ Public Class datagridA
                         sql = ""
                         user_parameter2012 = Nothing
                 End Select
-                sql = sql.ToLower
+                If type <> 3 Then sql = sql.ToLower
                 Database.ExecuteNonQuery(sql, CommandType.Text)
             End If
         Catch ex As Exception
@@ -1915,8 +1916,8 @@ Public Class datagridA
         For i3 = 0 To idb.Rows.Count - 1
 
             field = idb.Rows(i3)("tabfield")
-            If field.IndexOf("as") > 0 Then    'as 后字符为字段名
-                field = field.Substring(field.IndexOf("as") + 3)
+            If field.IndexOf(" as ") > 0 Then    'as 后字符为字段名
+                field = field.Substring(field.IndexOf(" as ") + 4)
             End If
             If field.IndexOf(".") > 0 Then
                 field = field.Substring(field.IndexOf(".") + 1)

@@ -136,13 +136,12 @@ Public Class exportexcel
     End Sub
     Sub saveexcel(ByVal myapp As Excel.Application)
         Dim mybook As Workbook = myapp.Workbooks(1)
-        ' Quit runs whether SaveAs succeeds or not; a failed save raises nothing to the caller.
+        ' Quit runs whether SaveAs succeeds or not; a failed save reaches the caller.
         Try
             mybook.SaveAs(OutFilePath)
-        Catch ex As Exception
-
+        Finally
+            myapp.Quit()
         End Try
-        myapp.Quit()
     End Sub
     Sub FormatReport(ByVal myapp As Excel.Application)
         Dim _c As Integer = BodyTable.Columns.Count
@@ -275,7 +274,7 @@ Public Class exportexcel
         _r.Font.Name = "黑体"
         _r.Font.Size = 16
         _r.HorizontalAlignment = Excel.XlVAlign.xlVAlignCenter
-        _r = _r.Offset(0, 1)
+        _r = _rg1.Offset(3, 11)
         _r.Value = "单位：元"
         _r.Font.Name = "黑体"
         _r.Font.Size = 10
@@ -330,9 +329,9 @@ Public Class exportexcel
         _rg1 = mysheet.Range("A1").Offset(offset, 0)
 
         For i As Integer = 0 To control.Rows.Count - 1
-            ' Checks as many header cells as control has rows, comparing names case-insensitively
+            ' Checks every header cell of the body's columns, comparing names case-insensitively
             ' against tabfield.
-            For ii As Integer = 0 To control.Rows.Count - 1
+            For ii As Integer = 0 To _c - 1
                 _r = _rg1.Offset(0, ii)
                 If _r.Value.ToString.ToLower = control.Rows(i)("tabfield").ToString.ToLower Then
                     _r.Value = control.Rows(i)("i_headtext")
@@ -354,8 +353,7 @@ Public Class exportexcel
 
     End Sub
     ''' <summary>
-    ''' Codes 1, 4 and 7 map to left, center and right; any other code reaches End Function and gets
-    ''' the enum's default value.
+    ''' Codes 4 and 7 map to center and right; 1 and any other code to left.
     ''' </summary>
     Function getalign(ByVal ai As Integer) As Excel.XlHAlign
         Select Case ai
@@ -365,6 +363,8 @@ Public Class exportexcel
                 Return Excel.XlHAlign.xlHAlignCenter
             Case 7
                 Return Excel.XlHAlign.xlHAlignRight
+            Case Else
+                Return Excel.XlHAlign.xlHAlignLeft
         End Select
     End Function
 

@@ -41,6 +41,11 @@ Public Class ExportExcelTests
         Assert.Equal({"1", "a", "b", "c", "钢管", "", "米", "宝钢", "甲", "10", "12.5"}, s(7))
         Assert.Equal("阀门", s(8)(4))
         Assert.Equal(9, s.Length)
+        ex.control.Rows.RemoveAt(0)
+        ex.CreateExcel("")
+        Assert.Equal("单价", Cells(ex)(6)(10))
+        ex.OutFilePath = IO.Path.Combine(IO.Path.GetTempPath(), "no-such-folder", "x.xls")
+        Assert.ThrowsAny(Of Exception)(Sub() ex.CreateExcel(""))
 
         Dim app As New ApplicationClass
         ex.creatxls(app)
@@ -67,6 +72,7 @@ Public Class ExportExcelTests
         Assert.Equal({"供应商：", "供应商甲"}, s(2).Skip(2).Take(2).ToArray())
         Assert.Equal("张三 020  138  6月1日", s(4)(3))
         Assert.Equal("合计", s(9)(2))
+        Assert.Equal({"一公司工程材料计划", "单位：元"}, s(5).Where(Function(v) v <> "").ToArray())
     End Sub
 
     <Fact>
@@ -75,6 +81,6 @@ Public Class ExportExcelTests
         Assert.Equal(XlHAlign.xlHAlignLeft, ex.getalign(1))
         Assert.Equal(XlHAlign.xlHAlignCenter, ex.getalign(4))
         Assert.Equal(XlHAlign.xlHAlignRight, ex.getalign(7))
-        Assert.Equal(CType(0, XlHAlign), ex.getalign(2))
+        Assert.Equal(XlHAlign.xlHAlignLeft, ex.getalign(2))
     End Sub
 End Class

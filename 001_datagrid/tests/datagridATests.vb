@@ -8,7 +8,7 @@ Public Class datagridATests
         t = dg.itab(t, 1, "t", "", "id", 10, "ID", "textbox", "int", 4, 7, "", False, "", 18, False, False, False, True, "", False, 20, 15, True, False, False, False, "textbox", 10, 100, True)
         t = dg.itab(t, 2, "t", "", "company", 20, "公司名称", "textbox", "String", 6, 1, "", True, "", 18, False, False, True, True, "init", True, 80, 40, True, True, True, True, "textbox", 20, 100, True)
         t = dg.itab(t, 3, "t", "", "amount", 30, "数量", "textbox", "integer", 4, 7, "", True, "", 18, False, False, True, True, "7", False, 50, 40, True, True, False, True, "textbox", 20, 100, True)
-        t = dg.itab(t, 4, "t", "", "kind", 40, "种类", "combobox", "String", 10, 1, "A|B", True, "", 18, False, False, True, True, "", False, 50, 40, True, True, False, True, "combobox", 20, 100, True)
+        t = dg.itab(t, 4, "t", "", "class", 40, "种类", "combobox", "String", 10, 1, "A|B", True, "", 18, False, False, True, True, "", False, 50, 40, True, True, False, True, "combobox", 20, 100, True)
         t = dg.itab(t, 5, "t", "", "sex", 50, "性别", "radiobutton", "String", 2, 1, "男|女", True, "", 18, False, False, True, True, "", False, 50, 40, True, True, False, True, "textbox", 20, 130, True)
         t = dg.itab(t, 6, "t", "", "created", 60, "日期", "datetimepicker", "datetime", 20, 1, "", True, "yyyy-MM-dd", 18, False, False, True, True, "", False, 80, 40, True, True, False, True, "textbox", 20, 100, True)
         t = dg.itab(t, 7, "t", "", "flag", 70, "标记", "checkbox", "boolean", 1, 4, "", True, "", 18, False, False, False, True, "1", False, 30, 20, True, True, False, True, "checkbox", 20, 60, True)
@@ -29,7 +29,7 @@ Public Class datagridATests
 
     Private Function Row(ByVal company As String, ByVal amount As String) As DataTable
         Dim t As New DataTable
-        For Each c In {"id", "company", "amount", "kind", "sex", "created", "flag"}
+        For Each c In {"id", "company", "amount", "class", "sex", "created", "flag"}
             t.Columns.Add(c)
         Next
         t.Rows.Add("5", company, amount, "B", "女", "2024-01-02", "True")
@@ -42,7 +42,7 @@ Public Class datagridATests
         Dim p = Laid(dg, frm)
         Assert.IsType(Of TextBox)(dg.getcontrol(p, "company"))
         Assert.Equal("公司名称", CType(dg.getcontrol(p, "company", "L"), Label).Text)
-        Dim kind As ComboBox = dg.getcontrol(p, "kind")
+        Dim kind As ComboBox = dg.getcontrol(p, "class")
         Assert.Equal(New Object() {"A", "B"}, kind.Items.Cast(Of Object).ToArray())
         Dim sex As Panel = dg.getcontrol(p, "sex")
         Assert.Equal(2, sex.Controls.OfType(Of RadioButton).Count())
@@ -66,8 +66,8 @@ Public Class datagridATests
         Assert.Same(dg.dat.Tables("law1"), grid.DataSource)
         Assert.Equal(GetType(Integer), dg.dat.Tables("law1").Columns("id").DataType)
         Assert.Equal(GetType(Date), dg.dat.Tables("law1").Columns("created").DataType)
-        Assert.Equal("id,company,amount,kind,sex,created,flag", dg.getsqlstring2012(""))
-        Assert.Equal("l.id,l.company,l.amount,l.kind,l.sex,l.created,l.flag", dg.getsqlstring2012("l"))
+        Assert.Equal("id,company,amount,class,sex,created,flag", dg.getsqlstring2012(""))
+        Assert.Equal("l.id,l.company,l.amount,l.class,l.sex,l.created,l.flag", dg.getsqlstring2012("l"))
     End Sub
 
     <Fact>
@@ -78,14 +78,21 @@ Public Class datagridATests
         Dim company As TextBox = dg.getcontrol(p, "company")
         Assert.Equal("ACME", company.Text)
         Assert.False(company.ReadOnly)
-        Assert.Equal("B", CType(dg.getcontrol(p, "kind"), ComboBox).Text)
+        Assert.Equal("B", CType(dg.getcontrol(p, "class"), ComboBox).Text)
         Assert.True(CType(dg.getcontrol(p, "sex"), Panel).Controls.OfType(Of RadioButton).Single(Function(r) r.Text = "女").Checked)
         Assert.Equal(New Date(2024, 1, 2), CType(dg.getcontrol(p, "created"), DateTimePicker).Value.Date)
-        Assert.True(CType(dg.getcontrol(p, "flag"), CheckBox).Checked)
+        Dim flag As CheckBox = dg.getcontrol(p, "flag")
+        Assert.True(flag.Checked)
+        dg.setvalue(flag, "")
+        Assert.False(flag.Checked)
+        Dim list As New CheckedListBox
+        list.Items.AddRange({"(01)甲", "(02)乙"})
+        dg.setvalue(list, "02")
+        Assert.Equal(1, list.SelectedIndex)
         dg.listgroup2012(Row("Other", "4"), p, dg.info, "D")
         Assert.Equal("Other", company.Text)
         Assert.True(company.ReadOnly)
-        Assert.False(CType(dg.getcontrol(p, "kind"), ComboBox).Enabled)
+        Assert.False(CType(dg.getcontrol(p, "class"), ComboBox).Enabled)
         frm.Close()
     End Sub
 
@@ -129,11 +136,15 @@ Public Class datagridATests
         Dim dg As New datagridA, frm As Form = Nothing
         Dim p = Laid(dg, frm)
         dg.listgroup2012(Row("O'Neil & Co", "3"), p, dg.info, "E")
-        CType(dg.getcontrol(p, "kind"), ComboBox).SelectedIndex = 1
+        CType(dg.getcontrol(p, "class"), ComboBox).SelectedIndex = 1
         Dim sql = dg.insertrecord2012(p, "t", "", "note|'x'")
-        Assert.Equal("insert into t(company,amount,kind,sex,created,note) values('O''Nei',3,'B','女','2024-01-02 00:00:00','x')", sql)
-        Assert.Equal("company,amount,kind,sex,created", dg.sqlinsertstring(p, 1))
-        Assert.Equal("company='O''Nei',amount=3,kind='B',sex='女',created='2024-01-02 00:00:00'", dg.sqlupdatstr2012(p))
+        Assert.Equal("insert into t(company,amount,class,sex,created,note) values('O''Neil',3,'B','女','2024-01-02 00:00:00','x')", sql)
+        Assert.Equal("company,amount,class,sex,created", dg.sqlinsertstring(p, 1))
+        Assert.Equal("company='O''Neil',amount=3,class='B',sex='女',created='2024-01-02 00:00:00'", dg.sqlupdatstr2012(p))
+        ' A quote at the field's last place stays paired.
+        CType(dg.getcontrol(p, "company"), TextBox).Text = "Smith's"
+        Assert.StartsWith("company='Smith''',", dg.sqlupdatstr2012(p))
+        Assert.Contains("values('Smith''',", dg.insertrecord2012(p, "t"))
         CType(dg.getcontrol(p, "company"), TextBox).Text = ""
         Assert.Equal("-1000", dg.insertrecord2012(p, "t"))
         frm.Close()

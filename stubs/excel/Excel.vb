@@ -207,7 +207,8 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ' One cell's value; a 2-D array writes its top-left part cell by cell, any other value goes
-        ' to every cell, and a merged range keeps it in its top-left cell.
+        ' to every cell, and a merged range keeps it in its top-left cell. As in Excel, a range that
+        ' covers only part of a merged range can't be written.
         Public Property Value As Object
             Get
                 If Row = LastRow AndAlso Column = LastColumn Then Return sheet.Cell(Row, Column)
@@ -220,6 +221,10 @@ Namespace Microsoft.Office.Interop.Excel
                 Return a
             End Get
             Set(ByVal v As Object)
+                If sheet.Merged.Any(Function(m) m.Row <= LastRow AndAlso m.LastRow >= Row AndAlso m.Column <= LastColumn AndAlso m.LastColumn >= Column AndAlso
+                                        (m.Row < Row OrElse m.LastRow > LastRow OrElse m.Column < Column OrElse m.LastColumn > LastColumn)) Then
+                    Throw New System.Runtime.InteropServices.COMException("Cannot change part of a merged cell.")
+                End If
                 Dim array = TryCast(v, Array)
                 For r = Row To LastRow
                     For c = Column To LastColumn
