@@ -328,6 +328,7 @@ Public Class Form_ADMIN
                 End If
             End If
         End If
+        dz.Abort()
     End Sub
     Private Function adfile(ByVal name As String) As String
         Dim folder As String = Path.GetFullPath(Application.StartupPath.ToString & "\AD\")
@@ -352,7 +353,7 @@ Public Class Form_ADMIN
 
         pic.Size = bm.Size
         pic.Height = pic.Parent.Height
-        If PictureBox1.Height > bm.Height Then
+        If pic.Height > bm.Height Then
             pic.Parent.Height = bm.Height
         End If
         pic.Location = New Point(CInt((pic.Parent.Width - pic.Width) / 2), 0)

@@ -69,6 +69,8 @@ Public Class Form_industry2
                 MessageBox.Show(ex.InnerException.Message.ToString & " 稍后再试!", "在线更新", MessageBoxButtons.OK)
             End If
             Exit Sub
+        Finally
+            client.Abort()
         End Try
         gobal.dg.cleatable(gobal.dat, "industry")
 

@@ -11,6 +11,7 @@ Public Class Form_law1
         Dim sr As New System.IO.StreamReader("htmlpage1.htm")
         Dim html As String
         html = sr.ReadToEnd()
+        sr.Close()
         Dim content As String
         Dim taxtype As String
 
@@ -20,7 +21,7 @@ Public Class Form_law1
         ' Appending "" turns a DBNull content into an empty string.
         content = dt.Rows(0)("content") & ""
 
-        taxtype = dt.Rows(0)("taxtype")
+        taxtype = dt.Rows(0)("taxtype") & ""
         '去掉最后的逗号
         If taxtype.Length > 0 Then
             If taxtype.Substring(taxtype.Length - 1, 1) = "," Then

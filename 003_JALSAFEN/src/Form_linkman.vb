@@ -153,13 +153,13 @@ Public Class Form_linkman
 
     Private Sub DataGridView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.Click
         If IsNothing(DataGridView1.CurrentRow) Then Exit Sub
-        Lxm.Text = DataGridView1.CurrentRow.Cells("xingmin").Value
-        Lc.Text = DataGridView1.CurrentRow.Cells("company").Value
-        Lm.Text = DataGridView1.CurrentRow.Cells("mobile").Value
-        Lp.Text = DataGridView1.CurrentRow.Cells("phone").Value
-        Le.Text = DataGridView1.CurrentRow.Cells("email").Value
-        La.Text = DataGridView1.CurrentRow.Cells("caddr").Value
-        Lh.Text = DataGridView1.CurrentRow.Cells("host").Value
+        Lxm.Text = DataGridView1.CurrentRow.Cells("xingmin").Value & ""
+        Lc.Text = DataGridView1.CurrentRow.Cells("company").Value & ""
+        Lm.Text = DataGridView1.CurrentRow.Cells("mobile").Value & ""
+        Lp.Text = DataGridView1.CurrentRow.Cells("phone").Value & ""
+        Le.Text = DataGridView1.CurrentRow.Cells("email").Value & ""
+        La.Text = DataGridView1.CurrentRow.Cells("caddr").Value & ""
+        Lh.Text = DataGridView1.CurrentRow.Cells("host").Value & ""
         PictureBox1.Tag = DataGridView1.CurrentRow.Cells("id").Value
     End Sub
 
@@ -184,10 +184,11 @@ Public Class Form_linkman
         ' mode.
         If OK_Button.Tag = 1 Then
             sql = dg.insertrecord2012(Panel5, "linkman", newid, "")
-            ' A return of 0 is treated as failure. For an update, this also covers an id that
-            ' matches no row.
+            ' A return of 0 is treated as failure and leaves the panel open with its values. For an
+            ' update, this also covers an id that matches no row.
             If dba.ExecuteNonQuery(sql, CommandType.Text) = 0 Then
                 MsgBox("保存失败:" & dba.StrError, MsgBoxStyle.Critical, My.Application.Info.Title)
+                Exit Sub
             Else
                 dg.enabledgroupbox2012(Panel5, False)
             End If

@@ -23,10 +23,10 @@ Public Class Form_memo
         dg.input2012(db1, Panel5, 260, "X")
         Dim mdate_tp As DateTimePicker = CType(dg.getcontrol(Panel5, "mdate", "T", 3), DateTimePicker)
         ' Matches the display format given to mdate and edate in madectab.
-        mdate_tp.CustomFormat = "yyyy-MM-dd hh:mm"
+        mdate_tp.CustomFormat = "yyyy-MM-dd HH:mm"
         mdate_tp.Format = DateTimePickerFormat.Custom
         mdate_tp = CType(dg.getcontrol(Panel5, "edate", "T", 3), DateTimePicker)
-        mdate_tp.CustomFormat = "yyyy-MM-dd hh:mm"
+        mdate_tp.CustomFormat = "yyyy-MM-dd HH:mm"
         mdate_tp.Format = DateTimePickerFormat.Custom
         setdt()
     End Sub
@@ -59,8 +59,8 @@ Public Class Form_memo
         ' must match the zmemo columns the grid and queries use.
         db1 = dg.itab(db1, 255, "memo", "", "id", 10, "ID", "textbox", "int", 4, 7, "", False, "", 18, False, False, False, True, "", False, 25, 25, True, False, False, True, "textbox", 10, 220, True)
         db1 = dg.itab(db1, 262, "memo", "", "zsubject", 80, "主题", "textbox", "String", 30, 1, "", True, "", 18, False, False, True, True, "", False, 80, 40, True, True, True, True, "textbox", 20, 220, True)
-        db1 = dg.itab(db1, 263, "memo", "", "mdate", 90, "开始时间", "datetime", "datetime", 30, 1, "", True, "yyyy-MM-dd hh:mm", 18, False, False, True, True, "", False, 90, 40, True, False, False, True, "textbox", 20, 150, True)
-        db1 = dg.itab(db1, 264, "memo", "", "edate", 90, "结束时间", "datetime", "datetime", 30, 1, "", True, "yyyy-MM-dd hh:mm", 18, False, False, True, True, "", False, 90, 40, True, False, False, True, "textbox", 20, 150, True)
+        db1 = dg.itab(db1, 263, "memo", "", "mdate", 90, "开始时间", "datetime", "datetime", 30, 1, "", True, "yyyy-MM-dd HH:mm", 18, False, False, True, True, "", False, 90, 40, True, False, False, True, "textbox", 20, 150, True)
+        db1 = dg.itab(db1, 264, "memo", "", "edate", 90, "结束时间", "datetime", "datetime", 30, 1, "", True, "yyyy-MM-dd HH:mm", 18, False, False, True, True, "", False, 90, 40, True, False, False, True, "textbox", 20, 150, True)
         db1 = dg.itab(db1, 265, "memo", "", "mnote", 80, "详细信息", "richtextbox", "String", 230, 1, "", True, "", 100, False, False, True, True, "", False, 80, 40, True, True, True, True, "textbox", 20, 220, True)
         db1 = dg.itab(db1, 266, "memo", "", "nme", 80, "不提示", "checkbox", "boolean", 230, 1, "", True, "", 100, False, False, True, True, "", False, 50, 40, True, True, False, True, "checkbox", 20, 220, True)
         Return db1
@@ -149,10 +149,10 @@ Public Class Form_memo
     Private Sub DataGridView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.Click
         If IsNothing(DataGridView1.CurrentRow) = False Then
             Lxm.Text = "详细信息"
-            Lc.Text = DataGridView1.CurrentRow.Cells("zsubject").Value
-            Lm.Text = DataGridView1.CurrentRow.Cells("mdate").Value
-            Lp.Text = DataGridView1.CurrentRow.Cells("edate").Value
-            RichTextBox1.Text = DataGridView1.CurrentRow.Cells("mnote").Value
+            Lc.Text = DataGridView1.CurrentRow.Cells("zsubject").Value & ""
+            Lm.Text = DataGridView1.CurrentRow.Cells("mdate").Value & ""
+            Lp.Text = DataGridView1.CurrentRow.Cells("edate").Value & ""
+            RichTextBox1.Text = DataGridView1.CurrentRow.Cells("mnote").Value & ""
             PictureBox1.Tag = DataGridView1.CurrentRow.Cells("id").Value
         End If
     End Sub
@@ -180,9 +180,10 @@ Public Class Form_memo
         If OK_Button.Tag = 1 Then
             dg.datatype = ""
             nss = dg.insertrecord2012(Panel5, "zmemo", mdate, "")
-            ' A result of 0 rows affected is treated as failure.
+            ' A result of 0 rows affected is treated as failure and leaves the panel open.
             If dba.ExecuteNonQuery(nss, CommandType.Text) = 0 Then
                 MsgBox("保存失败:" & dba.StrError, vbCritical + vbOKOnly, My.Application.Info.Title)
+                Exit Sub
             Else
                 dg.enabledgroupbox2012(Panel5, False)
             End If

@@ -61,6 +61,8 @@ Public Class Form_taxtype
                 MessageBox.Show(ex.InnerException.Message.ToString & " " & "稍后再试!", "在线更新", MessageBoxButtons.OK)
             End If
             Exit Sub
+        Finally
+            son.Abort()
         End Try
         dg.cleatable(dat, "taxtype")
         For i As Integer = 0 To dt.Rows.Count - 1

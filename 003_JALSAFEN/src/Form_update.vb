@@ -29,6 +29,8 @@ Public Class Form_update
                     MessageBox.Show(ex.InnerException.Message.ToString & " 稍后再试!", "在线更新", MessageBoxButtons.OK)
                 End If
                 Exit Sub
+            Finally
+                srv1.Abort()
             End Try
             ' The grid table is emptied first so repeated checks don't pile up duplicate rows.
             dg.cleatable(dat, "laws")
@@ -89,9 +91,9 @@ Public Class Form_update
 
     End Function
     ''' <summary>
-    ''' Acts on each row by its status text. Rows marked "数据获取错误" go through the insert branch on
-    ''' the next click, not the update branch. "已更新" and "已下载" match neither branch, so a second
-    ''' click skips finished rows.
+    ''' Acts on each row by its status text. Rows marked "数据获取错误" are tried again on the next
+    ''' click, through the update branch when LAW already holds the law, else through the insert
+    ''' branch. "已更新" and "已下载" match neither branch, so a second click skips finished rows.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim srv1 As New ServiceReference2.Service1Client
@@ -100,7 +102,7 @@ Public Class Form_update
         ToolStripStatusLabel1.Text = "正在下载更新...."
         For i = 0 To dat.Tables("laws").Rows.Count - 1
             '更新
-            If dat.Tables("laws").Rows(i).Item("status") = "更新" Then
+            If dat.Tables("laws").Rows(i).Item("status") = "更新" Or (dat.Tables("laws").Rows(i).Item("status") = "数据获取错误" AndAlso dba.ExecuteScalar("SELECT COUNT(*) FROM LAW WHERE SID=@sid", New ArrayList From {New SqlClient.SqlParameter("@sid", CLng(dat.Tables("laws").Rows(i).Item("id")))}, CommandType.Text) > 0) Then
                 Try
                     dt = srv1.Getlaw_detail(dat.Tables("laws").Rows(i).Item("id"))
                     ' Only the first row of the detail result is used.
@@ -108,16 +110,16 @@ Public Class Form_update
                     ' Apostrophes in the text become double quotes, so the stored content never
                     ' holds a single quote.
                     content = content.Replace("'", """")
-                    If dba.ExecuteNonQuery("update law set title ='" & SqlText(dat.Tables("laws").Rows(i).Item("title")) & "',docnum='" & SqlText(dat.Tables("laws").Rows(i).Item("docnum")) & _
-                               "',publishdept='" & SqlText(dat.Tables("laws").Rows(i).Item("publishdept")) & _
-                               "',publishdate='" & SqlText(dat.Tables("laws").Rows(i).Item("publishdate")) & _
-                               "',publish_time='" & SqlText(dat.Tables("laws").Rows(i).Item("publish_time")) & _
-                               "',taxtype='" & SqlText(dat.Tables("laws").Rows(i).Item("taxtype")) & _
-                               "',industry='" & SqlText(dat.Tables("laws").Rows(i).Item("industry")) & _
-                               "',Region='" & SqlText(dat.Tables("laws").Rows(i).Item("Region")) & _
-                                "',valid='" & SqlText(dat.Tables("laws").Rows(i).Item("valid")) & _
+                    If dba.ExecuteNonQuery("update law set title ='" & SqlText(dt.Rows(0).Item("title")) & "',docnum='" & SqlText(dt.Rows(0).Item("docnum")) & _
+                               "',publishdept='" & SqlText(dt.Rows(0).Item("publishdept")) & _
+                               "',publishdate='" & SqlText(dt.Rows(0).Item("publishdate")) & _
+                               "',publish_time='" & SqlText(dt.Rows(0).Item("publish_time")) & _
+                               "',taxtype='" & SqlText(dt.Rows(0).Item("taxtype")) & _
+                               "',industry='" & SqlText(dt.Rows(0).Item("industry")) & _
+                               "',Region='" & SqlText(dt.Rows(0).Item("Region")) & _
+                                "',valid='" & SqlText(dt.Rows(0).Item("valid")) & _
                                  "',content='" & SqlText(content) & _
-                                "',ifof='" & SqlText(dat.Tables("laws").Rows(i).Item("ifof")) & _
+                                "',ifof='" & SqlText(dt.Rows(0).Item("ifof")) & _
                                 "' where sid = " & CLng(dat.Tables("laws").Rows(i).Item("id")), CommandType.Text) = 0 Then
                         ' Zero affected rows means nothing was written. The row shows dba.StrError
                         ' instead.
@@ -143,7 +145,7 @@ Public Class Form_update
                                            & "','" & SqlDate(dt.Rows(0).Item("publish_time")) _
                                            & "','" & SqlText(dt.Rows(0).Item("taxtype")) _
                                            & "','" & SqlText(dt.Rows(0).Item("industry")) _
-                                           & "','" & SqlText(dt.Rows(0).Item("industry")) _
+                                           & "','" & SqlText(dt.Rows(0).Item("region")) _
                                            & "','" & SqlText(dt.Rows(0).Item("valid")) _
                                            & "','" & SqlText(content) _
                                            & "','" & SqlText(dt.Rows(0).Item("ifof")) & "')", CommandType.Text) = 0 Then
@@ -156,6 +158,7 @@ Public Class Form_update
                 End Try
             End If
         Next
+        srv1.Abort()
         ToolStripStatusLabel1.Text = " "
     End Sub
 

@@ -388,8 +388,13 @@ Partial Public Class Formmain
             Dim p As String = ListView1.Columns(0).Text
             p = p & "\" & ListView1.SelectedItems(0).SubItems(0).Text
             ' Directory.Delete without the recursive flag only removes an empty folder. A folder
-            ' that still has content raises an IOException here.
-            IO.Directory.Delete(p)
+            ' that still has content raises an IOException, shown here, and stays.
+            Try
+                IO.Directory.Delete(p)
+            Catch ex As IO.IOException
+                MessageBox.Show(ex.Message, My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End Try
             p = ListView1.Columns(0).Text
             list(ListView1, p)
         End If

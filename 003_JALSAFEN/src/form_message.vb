@@ -12,12 +12,12 @@ Public Class form_message
         ' becomes 09:05–10:05.
         t = t.AddMinutes(5)
 
-        gobal.dba.ExecuteNonQuery("update zmemo set mdate = '" & t.ToString & "' where id =" & memoid, CommandType.Text)
+        gobal.dba.ExecuteNonQuery("update zmemo set mdate = '" & t.ToString("yyyy-MM-dd HH:mm:ss") & "' where id =" & memoid, CommandType.Text)
         er = gobal.dba.ExecuteScalar("select Edate from zmemo where id =  " & memoid, CommandType.Text)
         t = CDate(er)
         t = t.AddMinutes(5)
 
-        gobal.dba.ExecuteNonQuery("update zmemo set Edate = '" & t.ToString & "' where id =" & memoid, CommandType.Text)
+        gobal.dba.ExecuteNonQuery("update zmemo set Edate = '" & t.ToString("yyyy-MM-dd HH:mm:ss") & "' where id =" & memoid, CommandType.Text)
         gobal.existmemform = 0
         Me.Close()
         Me.Dispose()
@@ -76,6 +76,7 @@ Public Class form_message
         Me.Hide()
         Dim f_memo As New Form_memo
         f_memo.ShowDialog()
+        f_memo.Dispose()
         gobal.existmemform = 0
         Me.Close()
         Me.Dispose()

@@ -155,6 +155,7 @@ Public Class Form_share
 
             End If
         Next r
+        s.Abort()
         load_datagrid2()
         MessageBox.Show("上传完成！", "资源共享", MessageBoxButtons.OK)
     End Sub

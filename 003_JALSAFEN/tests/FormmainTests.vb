@@ -131,6 +131,7 @@ Public Class FormmainTests
         Dim f = Main()
         f.Button5.PerformClick()
         f.DataGridView1.CurrentCell = f.DataGridView1.Rows(2).Cells("title")
+        dba.ExecuteNonQuery("update law set taxtype = null where title = '综合法'")
         Dim opened As Form_law1 = Nothing
         Using m As New Modals
             m.OnForm = Sub(d)
@@ -168,6 +169,9 @@ Public Class FormmainTests
             f.cmove_file.PerformClick()
             Assert.True(IO.File.Exists(IO.Path.Combine(dir, "sub", "a.txt")))
             Assert.Equal("1", item("sub").SubItems(1).Text)
+            item("sub").Selected = True
+            f.cdelete.PerformClick()
+            Assert.True(IO.File.Exists(IO.Path.Combine(dir, "sub", "a.txt")))
             item("sub").Selected = True
             Raise(f.ListView1, "OnDoubleClick")
             Assert.Equal(dir & "\sub", f.ListView1.Columns(0).Text)

@@ -25,6 +25,13 @@ Public Class ScreenTests
         c.Show()
         c.Button1.PerformClick()
         Fill(c.Panel5, "company", "ACME", "xingmin", "张三", "mobile", "138", "phone", "020", "email", "a@b.cn", "caddr", "广州", "host", "acme.cn")
+        dba = New DB.DbBase("Data Source=127.0.0.1,1;Initial Catalog=DAT;Connect Timeout=2")
+        Using m As New Modals
+            c.OK_Button.PerformClick()
+            Assert.Contains("保存失败", m.All)
+        End Using
+        Assert.True(c.Panel5.Visible)
+        dba = New DB.DbBase(connstring())
         c.OK_Button.PerformClick()
         Assert.Equal("ACME", dat.Tables("linkman").Rows(0)("company"))
         Pick(c.DataGridView1, 0)
@@ -46,6 +53,10 @@ Public Class ScreenTests
         c.DataGridView1.CurrentCell = c.DataGridView1.Rows(0).Cells(1)
         c.user_delete.PerformClick()
         Assert.Equal("Beta", dba.ExecuteScalar("select company from linkman"))
+        dba.ExecuteNonQuery("insert into linkman (company) values('Solo')")
+        c.TextBox1.Text = "Solo"
+        Pick(c.DataGridView1, 0)
+        Assert.Equal("Solo", c.Lc.Text)
         c.Close()
     End Sub
 
@@ -58,13 +69,14 @@ Public Class ScreenTests
         m.CheckBox1.Checked = False
         m.Button1.PerformClick()
         Fill(m.Panel5, "zsubject", "开会", "mnote", "三楼")
-        CType(dg.getcontrol(m.Panel5, "mdate", "T", 3), DateTimePicker).Value = New Date(2024, 6, 3, 9, 0, 0)
-        CType(dg.getcontrol(m.Panel5, "edate", "T", 3), DateTimePicker).Value = New Date(2024, 6, 3, 11, 0, 0)
+        CType(dg.getcontrol(m.Panel5, "mdate", "T", 3), DateTimePicker).Value = New Date(2024, 6, 3, 14, 0, 0)
+        CType(dg.getcontrol(m.Panel5, "edate", "T", 3), DateTimePicker).Value = New Date(2024, 6, 3, 16, 0, 0)
         m.OK_Button.PerformClick()
-        Assert.Equal(New Date(2024, 6, 3, 9, 0, 0), dba.ExecuteScalar("select mdate from zmemo where zsubject = '开会'"))
+        Assert.Equal(New Date(2024, 6, 3, 14, 0, 0), dba.ExecuteScalar("select mdate from zmemo where zsubject = '开会'"))
         Assert.Equal("开会", dat.Tables("zmemo").Rows(0)("zsubject"))
         Pick(m.DataGridView1, 0)
         Raise(m.PictureBox1, "OnClick")
+        Assert.Equal("2024-06-03 14:00", dg.getcontrol(m.Panel5, "mdate", "T", 3).Text)
         Fill(m.Panel5, "zsubject", "开大会")
         m.OK_Button.PerformClick()
         Assert.Equal(1, dba.ExecuteScalar("select count(*) from zmemo where zsubject = '开大会'"))
@@ -77,6 +89,10 @@ Public Class ScreenTests
         m.DataGridView1.CurrentCell = m.DataGridView1.Rows(0).Cells(1)
         m.user_delete.PerformClick()
         Assert.Equal("旧事", dba.ExecuteScalar("select zsubject from zmemo"))
+        dba.ExecuteNonQuery("insert into zmemo (zsubject,mdate) values('无详情','2024-07-01 08:00')")
+        m.TextBox1.Text = "无详情"
+        Pick(m.DataGridView1, 0)
+        Assert.Equal("无详情", m.Lc.Text)
         m.Close()
     End Sub
 

@@ -49,8 +49,8 @@ namespace ZK {
 
         public void Start() { 
             _repeatAction = _ => {
-                EmitRTEvents(GetRTEvents());
-                Task.Delay(1000, _cts.Token).ContinueWith(_repeatAction, _cts.Token); };
+                try { EmitRTEvents(GetRTEvents()); }
+                finally { Task.Delay(1000, _cts.Token).ContinueWith(_repeatAction, _cts.Token); } };
             _repeatAction.Invoke(null);
         }
 
