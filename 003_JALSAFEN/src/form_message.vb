@@ -43,18 +43,18 @@ Public Class form_message
         ' Times come back as HH:mm text, so the labels show no date.
         dt = gobal.dba.Loadtable("select zsubject,format(mdate,'HH:mm') as mdate,format(edate,'HH:mm') as edate from zmemo where id =" & memoid, CommandType.Text)
         If dt.Rows.Count > 0 Then
-            Lc.Text = dt.Rows(0).Item("zsubject")
-            Lm.Text = dt.Rows(0).Item("mdate")
-            Lp.Text = dt.Rows(0).Item("edate")
+            Lc.Text = dt.Rows(0).Item("zsubject") & ""
+            Lm.Text = dt.Rows(0).Item("mdate") & ""
+            Lp.Text = dt.Rows(0).Item("edate") & ""
         End If
         LinkLabel1.Text = "您有" & memnum & "条备忘，详细情况》》"
     End Sub
 
     Private Sub form_message_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If dt.Rows.Count > 0 Then
-            Lc.Text = dt.Rows(0).Item("zsubject")
-            Lm.Text = dt.Rows(0).Item("mdate")
-            Lp.Text = dt.Rows(0).Item("edate")
+            Lc.Text = dt.Rows(0).Item("zsubject") & ""
+            Lm.Text = dt.Rows(0).Item("mdate") & ""
+            Lp.Text = dt.Rows(0).Item("edate") & ""
         End If
         LinkLabel1.Text = "您有" & memnum & "条备忘，详细情况》》"
 

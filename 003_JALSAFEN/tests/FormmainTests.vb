@@ -267,6 +267,11 @@ Public Class FormmainTests
         Assert.Equal(True, dba.ExecuteScalar("select nme from zmemo"))
         Raise(f.memo, "OnTick")
         Assert.Empty(Application.OpenForms.OfType(Of form_message))
+        dba.ExecuteNonQuery("insert into zmemo (zsubject,mdate,nme) values('无结束','" & start.ToString("yyyy-MM-dd HH:mm:ss") & "',0)")
+        Raise(f.memo, "OnTick")
+        msg = Application.OpenForms.OfType(Of form_message).Single()
+        Assert.Equal("", msg.Lp.Text)
+        Raise(msg.LinkLabel2, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(msg.LinkLabel2.Links(0)))
         f.Close()
     End Sub
 
