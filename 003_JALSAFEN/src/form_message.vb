@@ -13,11 +13,13 @@ Public Class form_message
         t = t.AddMinutes(5)
 
         gobal.dba.ExecuteNonQuery("update zmemo set mdate = '" & t.ToString("yyyy-MM-dd HH:mm:ss") & "' where id =" & memoid, CommandType.Text)
-        er = gobal.dba.ExecuteScalar("select Edate from zmemo where id =  " & memoid, CommandType.Text)
-        t = CDate(er)
-        t = t.AddMinutes(5)
+        er = gobal.dba.ExecuteScalar("select Edate from zmemo where id =  " & memoid, CommandType.Text) & ""
+        If er <> "" Then
+            t = CDate(er)
+            t = t.AddMinutes(5)
 
-        gobal.dba.ExecuteNonQuery("update zmemo set Edate = '" & t.ToString("yyyy-MM-dd HH:mm:ss") & "' where id =" & memoid, CommandType.Text)
+            gobal.dba.ExecuteNonQuery("update zmemo set Edate = '" & t.ToString("yyyy-MM-dd HH:mm:ss") & "' where id =" & memoid, CommandType.Text)
+        End If
         gobal.existmemform = 0
         Me.Close()
         Me.Dispose()

@@ -271,7 +271,8 @@ Public Class FormmainTests
         Raise(f.memo, "OnTick")
         msg = Application.OpenForms.OfType(Of form_message).Single()
         Assert.Equal("", msg.Lp.Text)
-        Raise(msg.LinkLabel2, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(msg.LinkLabel2.Links(0)))
+        msg.OK_Button.PerformClick()
+        Assert.Equal(start.AddMinutes(5).ToString("yyyy-MM-dd HH:mm:ss"), CDate(dba.ExecuteScalar("select mdate from zmemo where zsubject = '无结束'")).ToString("yyyy-MM-dd HH:mm:ss"))
         f.Close()
     End Sub
 
