@@ -2,7 +2,6 @@ using System;
 using System.Collections;
 using System.Data;
 using System.Data.SqlClient;
-using Microsoft.VisualBasic;
 
 namespace DB
 {
@@ -51,7 +50,7 @@ namespace DB
         public int ExecuteNonQuery(string OleDbCommandText, ArrayList OleDbParameters, CommandType OleDbCommandType = CommandType.Text)
         {
             SqlCommand oCmd = CreateSqlComm(OleDbCommandText, OleDbParameters, OleDbCommandType);
-            if ((oCmd == null))
+            if (oCmd == null)
             {
                 return 0;
             }
@@ -79,7 +78,7 @@ namespace DB
         /// <param name="CommandType">文本(text) or 存储过程(Storeprocedure)</param>
         public bool ExecuteBool(string OleDbCommandText, ArrayList OleDbParameters, CommandType OleDbCommandType = CommandType.Text)
         {
-            if (ExecuteNonQuery(OleDbCommandText, OleDbParameters, OleDbCommandType) >= 0 & Strings.Len(StrError) == 0)
+            if (ExecuteNonQuery(OleDbCommandText, OleDbParameters, OleDbCommandType) >= 0 && string.IsNullOrEmpty(StrError))
             {
                 return true;
             }
@@ -94,7 +93,7 @@ namespace DB
         /// <param name="CommandType">文本(text) or 存储过程(Storeprocedure)</param>
         public bool ExecuteBool(string OleDbCommandText, CommandType OleDbCommandType = CommandType.Text)
         {
-            return ExecuteNonQuery(OleDbCommandText, null, OleDbCommandType) >= 0 & Strings.Len(StrError) == 0;
+            return ExecuteNonQuery(OleDbCommandText, null, OleDbCommandType) >= 0 && string.IsNullOrEmpty(StrError);
         }
 
         /// <summary>
@@ -107,7 +106,7 @@ namespace DB
         {
             object res = null;
             SqlCommand oCmd = CreateSqlComm(OleDbCommandText, OleDbParameters, OleDbCommandType);
-            if ((oCmd == null))
+            if (oCmd == null)
             {
                 return null;
             }
@@ -147,7 +146,7 @@ namespace DB
         public DataSet LoadDateSet(string OleDbCommandText, ArrayList OleDbParameters, CommandType OleDbCommandType = CommandType.Text)
         {
             DataSet dat;
-            if (Information.IsNothing(SqlDa))
+            if (SqlDa == null)
                 SqlDa = new SqlDataAdapter();
 
             dat = new DataSet();
@@ -189,11 +188,11 @@ namespace DB
             {
                 dat.Tables[dname].Clear();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
             }
 
-            if (Information.IsNothing(SqlDa))
+            if (SqlDa == null)
                 SqlDa = new SqlDataAdapter();
 
             SqlDa.SelectCommand = CreateSqlComm(OleDbCommandText, OleDbParameters, OleDbCommandType);
@@ -250,7 +249,7 @@ namespace DB
         public DataTable Loadtable(string OleDbCommandText, CommandType OleDbCommandType = CommandType.Text)
         {
             var ds = LoadDateSet(OleDbCommandText, null, OleDbCommandType);
-            if (ds is object)
+            if (ds != null)
             {
                 if (ds.Tables.Count > 0)
                 {
@@ -285,13 +284,10 @@ namespace DB
                 return null;
             }
 
-            {
-                var withBlock = OleDbComm;
-                withBlock.Connection = Conn.ConnObj;
-                withBlock.CommandType = OleDbCommandType;
-                withBlock.CommandText = OleDbCommandText;
-                withBlock.CommandTimeout = 5;
-            }
+            OleDbComm.Connection = Conn.ConnObj;
+            OleDbComm.CommandType = OleDbCommandType;
+            OleDbComm.CommandText = OleDbCommandText;
+            OleDbComm.CommandTimeout = 5;
 
             AddParameters(OleDbComm, OleDbParameters);
             return OleDbComm;

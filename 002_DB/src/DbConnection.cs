@@ -1,9 +1,6 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
-using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
-using DB;
 
 namespace DB
 {
@@ -13,18 +10,18 @@ namespace DB
     public class DbConnection
     {
         private SqlConnection _Connect;
-        private string _instance;
+        private string _connString;
         private string m_LastError;
 
-        public static string ConnString = My.MySettingsProperty.Settings.MSsql_conn2;
+        public static string ConnString = My.MySettings.Default.MSsql_conn2;
 
         public DbConnection(string cstring)
         {
-            if (Operators.CompareString(cstring, "", false) != 0)
+            if (!string.IsNullOrEmpty(cstring))
                 ConnString = cstring;
             else
-                ConnString = My.MySettingsProperty.Settings.MSsql_conn2;
-            _instance = ConnString;
+                ConnString = My.MySettings.Default.MSsql_conn2;
+            _connString = ConnString;
         }
 
         /// <summary>
@@ -35,16 +32,7 @@ namespace DB
             get
             {
                 if (_Connect is null)
-                {
-                    try
-                    {
-                        _Connect = new SqlConnection(_instance);
-                    }
-                    catch (Exception ex)
-                    {
-                        throw;
-                    }
-                }
+                    _Connect = new SqlConnection(_connString);
 
                 return _Connect;
             }
@@ -58,7 +46,7 @@ namespace DB
             m_LastError = "";
             try
             {
-                if (!(ConnObj.State == ConnectionState.Open))
+                if (ConnObj.State != ConnectionState.Open)
                     ConnObj.Open();
 
                 return true;

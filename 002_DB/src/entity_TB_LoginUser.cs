@@ -1,9 +1,4 @@
-using System.CodeDom.Compiler;
 using System.Data.OleDb;
-using System.Data.SqlClient;
-using System.Diagnostics;
-using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 
 namespace DB
 {
@@ -16,7 +11,7 @@ namespace DB
         private string _Userid;
         private string _UserName;
         private bool _CheckLogin;
-        public const System.Data.OleDb.OleDbType COL_TYPE_ABCDEF = OleDbType.WChar;
+        public const OleDbType COL_TYPE_ABCDEF = OleDbType.WChar;
         public const int COL_LEN_ABCDEF = 255;
         public const OleDbType COL_TYPE_DEFAULT = OleDbType.UnsignedTinyInt;
         public const int COL_LEN_DEFAULT = 4;
@@ -28,11 +23,6 @@ namespace DB
         public const int COL_LEN_USERID = 10;
         public const OleDbType COL_TYPE_USERNAME = OleDbType.WChar;
         public const int COL_LEN_USERNAME = 50;
-
-        [System.Diagnostics.DebuggerNonUserCode()]
-        public entity_TB_LoginUser()
-        {
-        }
 
         public string ABCDEF
         {

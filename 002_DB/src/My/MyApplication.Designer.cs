@@ -1,6 +1,3 @@
-using Microsoft.VisualBasic;
-using System.Diagnostics;
-
 namespace DB.My
 {
     [global::System.CodeDom.Compiler.GeneratedCode("MyTemplate", "8.0.0.0")]

@@ -1,6 +1,3 @@
-using System.Diagnostics;
-using Microsoft.VisualBasic;
-
 namespace DB.My
 {
     [global::System.CodeDom.Compiler.GeneratedCode("MyTemplate", "8.0.0.0")]

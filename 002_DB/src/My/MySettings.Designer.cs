@@ -1,10 +1,3 @@
-using System.CodeDom.Compiler;
-using System.ComponentModel;
-using System.Configuration;
-using System.Diagnostics;
-using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
-
 namespace DB.My
 {
     [global::System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "10.0.0.0")]
@@ -34,7 +27,7 @@ namespace DB.My
         {
             get
             {
-                return Conversions.ToString(this["MSsql_conn"]);
+                return (string)this["MSsql_conn"];
             }
         }
 
@@ -45,23 +38,11 @@ namespace DB.My
         {
             get
             {
-                return Conversions.ToString(this["MSsql_conn2"]);
+                return (string)this["MSsql_conn2"];
             }
             set
             {
                 this["MSsql_conn2"] = value;
-            }
-        }
-    }
-
-    /// <summary>The module behind My.Settings: its Settings property gives MySettings.Default.</summary>
-    internal static class MySettingsProperty
-    {
-        internal static MySettings Settings
-        {
-            get
-            {
-                return MySettings.Default;
             }
         }
     }
