@@ -1,4 +1,4 @@
-Imports System.Data.DB
+Imports DB
 Imports System.Data.SqlClient
 Imports Microsoft.Office.Interop
 Imports System.Math

@@ -354,11 +354,11 @@ Public Class datagridA
         tymc = LCase(ob.GetType().Name)
         Select Case tymc
             Case "datetime"
-                Dim id29 As DateTimePicker = ob
-                id29.Value = IIf(Not IsDBNull(str) And str <> "", str, Now.Date)
+                Dim dtp As DateTimePicker = ob
+                dtp.Value = IIf(Not IsDBNull(str) And str <> "", str, Now.Date)
             Case "datetimepicker"
-                Dim id30 As DateTimePicker = ob
-                id30.Value = IIf(Not IsDBNull(str) And str <> "", str, Now.Date)
+                Dim dtp As DateTimePicker = ob
+                dtp.Value = IIf(Not IsDBNull(str) And str <> "", str, Now.Date)
             Case "textbox"
                 Dim tb1 As TextBox
                 tb1 = ob
@@ -594,13 +594,13 @@ Public Class datagridA
                 name = name.Substring(name.IndexOf(".") + 1)
             End If
 
-            Dim F7value As String
+            Dim tymc As String
 
             Location = New Point(idb.Rows(name_i2).Item("location_L"), idb.Rows(name_i2).Item("location_T"))
 
-            F7value = idb.Rows(name_i2).Item("i_type").ToString.ToLower
+            tymc = idb.Rows(name_i2).Item("i_type").ToString.ToLower
 
-            Select Case F7value
+            Select Case tymc
                 Case "mvarchar", "string"
                     ws = System.Windows.Forms.ImeMode.On
                 Case "varchar", "int", "decimal"
@@ -608,9 +608,9 @@ Public Class datagridA
             End Select
 
 
-            F7value = idb.Rows(name_i2).Item("i_controltype").ToString.ToLower
+            tymc = idb.Rows(name_i2).Item("i_controltype").ToString.ToLower
 
-            Select Case F7value
+            Select Case tymc
                 Case "textbox"
 
                     ob1.Multiline = False

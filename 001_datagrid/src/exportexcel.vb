@@ -104,11 +104,6 @@ Public Class exportexcel
     End Sub
     Sub CreateExcel(ByVal su As String)
         Dim myapp As Excel.Application
-        Dim offset As Integer = 4
-        Dim mylayout As Integer = 1
-        myapp = New Excel.ApplicationClass
-        If System.IO.File.Exists(OutFilePath) = False Then
-        End If
         myapp = New Excel.ApplicationClass
         myapp.Visible = False
         creatxls(myapp)
@@ -145,7 +140,7 @@ Public Class exportexcel
     End Sub
     Sub FormatReport(ByVal myapp As Excel.Application)
         Dim _c As Integer = BodyTable.Columns.Count
-        Dim _r_2 As Integer = BodyTable.Rows.Count
+        Dim _rows As Integer = BodyTable.Rows.Count
         Dim mysheet As Worksheet = myapp.Workbooks(1).Worksheets(Title)
 
         Dim _rg1 As Range
@@ -156,7 +151,6 @@ Public Class exportexcel
         _r = mysheet.Range("E:E")
         _r.Insert()
 
-        _r = mysheet.Cells(1, 1)
         _r = mysheet.Range("A:D")
 
         _r.EntireColumn.Delete(0)
@@ -176,8 +170,8 @@ Public Class exportexcel
         _r.Value = 1
         ' The start cell already holds 1, so a single row needs no fill; for 10 rows the fill
         ' spans 10 cells, numbered 1 to 10.
-        If _r_2 > 1 Then
-            _r.AutoFill(mysheet.Range(_r, _r.Offset(_r_2 - 1, 0)), Excel.XlAutoFillType.xlFillSeries)
+        If _rows > 1 Then
+            _r.AutoFill(mysheet.Range(_r, _r.Offset(_rows - 1, 0)), Excel.XlAutoFillType.xlFillSeries)
         End If
 
         _r = mysheet.Range("A:A")
@@ -189,7 +183,6 @@ Public Class exportexcel
             _r = _rg1.Offset(offset, ii)
             If _r.Value = "单价" Then
 
-                _rg1 = _rg1.Offset(0, _r.Column)
                 _rg1 = mysheet.Columns(_r.Column + 1)
                 ' Three inserts at the same column make room for 合计, 领用人 and 时间 right of 单价.
                 _rg1.Insert()
@@ -203,23 +196,23 @@ Public Class exportexcel
                 _rg1.Value = "时间"
                 _r = _r.Offset(0, 1)
                 Dim fld As Decimal = 0
-                For jj As Integer = 1 To _r_2
+                For jj As Integer = 1 To _rows
                     mysheet.Cells(offset + 1 + jj, 10).value = mysheet.Cells(offset + 1 + jj, 8).value * mysheet.Cells(offset + 1 + jj, 9).value
                     fld = fld + mysheet.Cells(offset + 1 + jj, 10).value
                 Next
                 ' Worked example: offset 4, 10 rows, addline_b 1 gives header row 5, data rows
                 ' 6–15, this total in row 16 and the signature labels in row 17.
-                mysheet.Cells(offset + 1 + _r_2 + addline_b, 10).value = fld
+                mysheet.Cells(offset + 1 + _rows + addline_b, 10).value = fld
                 Exit For
             End If
         Next
 
         _rg1 = mysheet.Range("A1")
-        _r = mysheet.Range(_rg1.Offset(offset, 1), _rg1.Offset(offset + _r_2 + addline_b, _c))
+        _r = mysheet.Range(_rg1.Offset(offset, 1), _rg1.Offset(offset + _rows + addline_b, _c))
         _r.Font.Name = "黑体"
         _r.Font.Size = 10
 
-        _rg1 = mysheet.Range(_rg1.Offset(offset, 1), _rg1.Offset(offset + _r_2 + addline_b, 1))
+        _rg1 = mysheet.Range(_rg1.Offset(offset, 1), _rg1.Offset(offset + _rows + addline_b, 1))
         _rg1.Borders(Excel.XlBordersIndex.xlEdgeLeft).Weight = Excel.XlBorderWeight.xlMedium
 
         'make head
@@ -263,7 +256,6 @@ Public Class exportexcel
                      HeaderTable.Rows(0)("thrq")
 
         'make head3
-        _r = mysheet.Range("C2")
         _r = mysheet.Range(_rg1, _rg1.Offset(3, 11))
         _r.Font.Name = "黑体"
         _r.Font.Size = 10
@@ -280,16 +272,16 @@ Public Class exportexcel
         _r.Font.Size = 10
         _r.ColumnWidth = 8
 
-        _rg1 = mysheet.Range(mysheet.Cells(offset + 1 + _r_2 + addline_b, 3), mysheet.Cells(offset + 1 + _r_2 + addline_b, 9))
+        _rg1 = mysheet.Range(mysheet.Cells(offset + 1 + _rows + addline_b, 3), mysheet.Cells(offset + 1 + _rows + addline_b, 9))
         _rg1.Merge()
         _rg1.Value = "合计"
         _rg1.HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
 
-        _rg1 = mysheet.Cells(offset + 2 + _r_2 + addline_b, 3)
+        _rg1 = mysheet.Cells(offset + 2 + _rows + addline_b, 3)
         _rg1.Value = "施工部门："
         _rg1.Font.Name = "黑体"
         _rg1.Font.Size = 10
-        _rg1 = mysheet.Cells(offset + 2 + _r_2 + addline_b, 12)
+        _rg1 = mysheet.Cells(offset + 2 + _rows + addline_b, 12)
         _rg1.Value = "负责人："
         _rg1.Font.Name = "黑体"
         _rg1.Font.Size = 10
@@ -298,10 +290,10 @@ Public Class exportexcel
         mysheet.Range("A:T").Interior.ColorIndex = Excel.XlColorIndex.xlColorIndexAutomatic
     End Sub
     Sub fillsheet(ByVal myapp As Excel.Application)
-        Dim _r_2 As Integer = BodyTable.Rows.Count
+        Dim _rows As Integer = BodyTable.Rows.Count
         Dim _c As Integer = BodyTable.Columns.Count
         Dim _s As Integer = 1
-        Dim s(_r_2 + 1 + addline_b, _c) As String
+        Dim s(_rows + 1 + addline_b, _c) As String
         Dim mysheet As Worksheet = myapp.Workbooks(1).Worksheets(Title)
 
         Dim _rg1 As Range
@@ -313,7 +305,7 @@ Public Class exportexcel
             s(0, i) = BodyTable.Columns.Item(i).ColumnName
         Next
 
-        For i As Integer = 1 To _r_2
+        For i As Integer = 1 To _rows
             For ii As Integer = 0 To _c - _s
                 ' DBNull cells are skipped and their array slots stay Nothing, so they end up
                 ' blank.
@@ -322,9 +314,9 @@ Public Class exportexcel
                 End If
             Next
         Next
-        ' One bulk write of the 2-D array; Resize takes only the top-left (_r_2 + 1) × _c part, so
+        ' One bulk write of the 2-D array; Resize takes only the top-left (_rows + 1) × _c part, so
         ' the extra row and column the array bounds allow are never written.
-        _rg1.Resize(_r_2 + 1, _c).Value = s
+        _rg1.Resize(_rows + 1, _c).Value = s
 
         _rg1 = mysheet.Range("A1").Offset(offset, 0)
 
@@ -335,21 +327,21 @@ Public Class exportexcel
                 _r = _rg1.Offset(0, ii)
                 If _r.Value.ToString.ToLower = control.Rows(i)("tabfield").ToString.ToLower Then
                     _r.Value = control.Rows(i)("i_headtext")
-                    _r = mysheet.Range(_r, _r.Offset(_r_2, 0))
-                    ' Alignment covers the header cell and the _r_2 data rows below it.
+                    _r = mysheet.Range(_r, _r.Offset(_rows, 0))
+                    ' Alignment covers the header cell and the _rows data rows below it.
                     _r.HorizontalAlignment = getalign(Val(control.Rows(i)("i_align")))
                     _r.Columns.AutoFit()
                 End If
             Next
         Next
         _rg1 = mysheet.Range("A1")
-        mysheet.Range(_rg1.Offset(offset, 0), _rg1.Offset(offset + _r_2 + addline_b, _c - 1)).Borders.Weight = 1
-        mysheet.Range(_rg1.Offset(offset, 0), _rg1.Offset(offset + _r_2 + addline_b, 0)).Borders(Excel.XlBordersIndex.xlEdgeLeft).Weight = Excel.XlBorderWeight.xlMedium
-        mysheet.Range(_rg1.Offset(offset, _c - 1), _rg1.Offset(offset + _r_2 + addline_b, _c - 1)).Borders(Excel.XlBordersIndex.xlEdgeRight).Weight = Excel.XlBorderWeight.xlMedium
+        mysheet.Range(_rg1.Offset(offset, 0), _rg1.Offset(offset + _rows + addline_b, _c - 1)).Borders.Weight = 1
+        mysheet.Range(_rg1.Offset(offset, 0), _rg1.Offset(offset + _rows + addline_b, 0)).Borders(Excel.XlBordersIndex.xlEdgeLeft).Weight = Excel.XlBorderWeight.xlMedium
+        mysheet.Range(_rg1.Offset(offset, _c - 1), _rg1.Offset(offset + _rows + addline_b, _c - 1)).Borders(Excel.XlBordersIndex.xlEdgeRight).Weight = Excel.XlBorderWeight.xlMedium
         mysheet.Range(_rg1.Offset(offset, 0), _rg1.Offset(offset, _c - 1)).Borders(Excel.XlBordersIndex.xlEdgeTop).Weight = Excel.XlBorderWeight.xlMedium
         mysheet.Range(_rg1.Offset(offset, 0), _rg1.Offset(offset, _c - 1)).Borders(Excel.XlBordersIndex.xlEdgeBottom).Weight = Excel.XlBorderWeight.xlThin
         mysheet.Range(_rg1.Offset(offset, 0), _rg1.Offset(offset, _c - 1)).HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
-        mysheet.Range(_rg1.Offset(offset + _r_2 + addline_b, 0), _rg1.Offset(offset + _r_2 + addline_b, _c - 1)).Borders(Excel.XlBordersIndex.xlEdgeBottom).Weight = Excel.XlBorderWeight.xlMedium
+        mysheet.Range(_rg1.Offset(offset + _rows + addline_b, 0), _rg1.Offset(offset + _rows + addline_b, _c - 1)).Borders(Excel.XlBordersIndex.xlEdgeBottom).Weight = Excel.XlBorderWeight.xlMedium
 
     End Sub
     ''' <summary>
