@@ -65,7 +65,6 @@ Public Class Form_share
         Dim ss As String
         Dim aa As String
         Dim cman As String
-        Dim tab As String
         Select Case Button1.Tag
             Case 0
                 dg.initdat2012(True, True)
@@ -94,7 +93,6 @@ Public Class Form_share
                     MsgBox("检查输入项:" & dg.StrError, MsgBoxStyle.Critical, My.Application.Info.Title)
                     Exit Sub
                 End If
-                tab = ""
                 aa = dg.sqlupdatstr2012(Panel1, "all")
                 aa = "update share set " & aa & " where id = " & dg.getcontrol(Panel1, "id", "T", 3).text
                 If dba.ExecuteNonQuery(aa, CommandType.Text) = 0 Then
