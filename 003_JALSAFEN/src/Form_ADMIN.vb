@@ -277,8 +277,6 @@ Public Class Form_ADMIN
 
             If imagPath IsNot Nothing AndAlso System.IO.File.Exists(imagPath) Then
                 Dim bm1 As Bitmap = New Bitmap(imagPath)
-                Dim img As Image = Image.FromFile(imagPath)
-                img.Dispose()
                 piccenter(PictureBox1, bm1)
             End If
         End If
@@ -290,8 +288,6 @@ Public Class Form_ADMIN
 
             If imagPath IsNot Nothing AndAlso System.IO.File.Exists(imagPath) Then
                 Dim bm1 As Bitmap = New Bitmap(imagPath)
-                Dim img As Image = Image.FromFile(imagPath)
-                img.Dispose()
                 piccenter(PictureBox2, bm1)
             End If
         End If

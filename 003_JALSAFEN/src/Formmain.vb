@@ -698,8 +698,6 @@ Partial Public Class Formmain
 
             If imagPath IsNot Nothing AndAlso System.IO.File.Exists(imagPath) Then
                 Dim bm1 As Bitmap = New Bitmap(imagPath)
-                Dim img As Image = Image.FromFile(imagPath)
-                img.Dispose()
                 piccenter(PictureBox1, bm1)
             End If
         End If
@@ -711,8 +709,6 @@ Partial Public Class Formmain
 
             If imagPath IsNot Nothing AndAlso System.IO.File.Exists(imagPath) Then
                 Dim bm1 As Bitmap = New Bitmap(imagPath)
-                Dim img As Image = Image.FromFile(imagPath)
-                img.Dispose()
                 piccenter(PictureBox2, bm1)
             End If
         End If
