@@ -8,10 +8,10 @@ Namespace JALSAFEN
 Public Class Form_industry2
 
     Dim db1 As New DataTable
-    Private Sub Form_cs2_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Form_industry2_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         gobal.dg.restore_menu(Me)
     End Sub
-    Private Sub Form_cs2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_industry2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         gobal.dg.autocenter(Me)
         gobal.dba = New DB.DbBase(gobal.connstring())
         db1 = madectab("con")
@@ -35,7 +35,7 @@ Public Class Form_industry2
         Return tab
     End Function
 
-    Private Sub Form_cs2_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Move
+    Private Sub Form_industry2_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Move
         gobal.dg.autocenter(Me)
     End Sub
    

@@ -1,11 +1,11 @@
 Namespace JALSAFEN
 Public Class Form_linkman
     Dim db1 As New DataTable
-    Private Sub Form_cs2_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Form_linkman_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         dg.restore_menu(Me)
     End Sub
 
-    Private Sub Form_cs2_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_linkman_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         dg.autocenter(Me)
 
@@ -52,7 +52,7 @@ Public Class Form_linkman
 
     End Function
 
-    Private Sub Form_cs2_Move(sender As Object, e As System.EventArgs) Handles Me.Move
+    Private Sub Form_linkman_Move(sender As Object, e As System.EventArgs) Handles Me.Move
         dg.autocenter(Me)
     End Sub
     Sub load_datagrid2()
@@ -110,12 +110,12 @@ Public Class Form_linkman
         load_datagrid2()
 
     End Sub
-    Private Sub 删除产品名称ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles user_delete.Click
+    Private Sub user_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles user_delete.Click
         If DataGridView1.CurrentRow Is Nothing Then Exit Sub
-        Dim iii As Integer = DataGridView1.CurrentRow.Index
+        Dim n As Integer = DataGridView1.CurrentRow.Index
         ' A row with no id has never been stored, so it is only removed from the grid.
-        If Not IsDBNull(DataGridView1.Rows(iii).Cells("id").Value) Then
-            dba.ExecuteNonQuery("delete from linkman where id =" & DataGridView1.Rows(iii).Cells("id").Value, CommandType.Text)
+        If Not IsDBNull(DataGridView1.Rows(n).Cells("id").Value) Then
+            dba.ExecuteNonQuery("delete from linkman where id =" & DataGridView1.Rows(n).Cells("id").Value, CommandType.Text)
         End If
         DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
         load_datagrid2()
@@ -179,7 +179,7 @@ Public Class Form_linkman
         If dg.availabilitys(Panel5) = False Then
             MsgBox("检查输入项:" & dg.StrError, MsgBoxStyle.Critical, My.Application.Info.Title) : Exit Sub
         End If
-        Dim newid As String = "", sql As String, siii As String
+        Dim newid As String = "", sql As String, str As String
         ' Tag 1 means add mode, set by Button1 and user_add; PictureBox1_Click sets 2 for edit
         ' mode.
         If OK_Button.Tag = 1 Then
@@ -201,8 +201,8 @@ Public Class Form_linkman
                 MsgBox("修改失败！", MsgBoxStyle.Critical, My.Application.Info.Title)
                 Exit Sub
             End If
-            siii = dg.sqlupdatstr2012(Panel5, "all")
-            sql = "update linkman set " & siii & " where id = " & editId.ToString(System.Globalization.CultureInfo.InvariantCulture)
+            str = dg.sqlupdatstr2012(Panel5, "all")
+            sql = "update linkman set " & str & " where id = " & editId.ToString(System.Globalization.CultureInfo.InvariantCulture)
             If dba.ExecuteNonQuery(sql, CommandType.Text) = 0 Then
 
                 ' Matches the provider's string-truncation message so an over-long entry gets its

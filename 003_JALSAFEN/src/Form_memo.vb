@@ -2,11 +2,11 @@ Imports System.Data.OleDb
 Namespace JALSAFEN
 Public Class Form_memo
 
-    Private Sub Form_cs2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Form_memo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         dg.restore_menu(Me)
     End Sub
 
-    Private Sub Form_cs2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_memo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dg.autocenter(Me)
         dba = New DB.DbBase(connstring)
         db1 = madectab("con")
@@ -65,7 +65,7 @@ Public Class Form_memo
         db1 = dg.itab(db1, 266, "memo", "", "nme", 80, "不提示", "checkbox", "boolean", 230, 1, "", True, "", 100, False, False, True, True, "", False, 50, 40, True, True, False, True, "checkbox", 20, 220, True)
         Return db1
     End Function
-    Private Sub Form_cs2_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
+    Private Sub Form_memo_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         dg.autocenter(Me)
     End Sub
     Sub load_datagrid2()
@@ -110,7 +110,7 @@ Public Class Form_memo
         Return p
     End Function
 
-    Private Sub 删除产品名称ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles user_delete.Click
+    Private Sub user_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles user_delete.Click
         If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim n As Integer = Me.DataGridView1.CurrentRow.Index
         ' A row without an id is only removed from the grid; a row with an id is deleted from the

@@ -5,7 +5,7 @@ Public Class Form_regeditN
 	Public db1 As New DataTable	
 	Dim m_lasterr As String = ""
 	Private r As Service1Client = New Service1Client
-	Private Sub Form_regedit_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+	Private Sub Form_regeditN_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 		dg.autocenter(Me)
 		gobal.dba = New DB.DbBase(connstring)
 		db1 = madectab("con")
@@ -47,9 +47,9 @@ Public Class Form_regeditN
 	End Function
 	Function CHECKUNAME() As Boolean
 		Dim uname As String = dg.getcontrol(Panel1, "uname", "T", 3).text
-		Dim SAPService As Service1Client = New Service1Client
+		Dim client As Service1Client = New Service1Client
 		Try
-			Dim RESPONSE As DataTable = SAPService.GetUsers_ByUname(uname)
+			Dim RESPONSE As DataTable = client.GetUsers_ByUname(uname)
 			If RESPONSE.Rows.Count > 0 Then
 				MessageBox.Show("用户名已经存在！", "注册", MessageBoxButtons.OK)
 				Return True

@@ -3,11 +3,11 @@ Imports System.Data.OleDb
 Namespace JALSAFEN
 Public Class Form_taxtype
     Dim db1 As New DataTable
-    Private Sub Form_cs2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Form_taxtype_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         dg.restore_menu(Me)
 
     End Sub
-    Private Sub Form_cs2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Form_taxtype_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         dg.autocenter(Me)
 
         dba = New DbBase(connstring)
@@ -28,7 +28,7 @@ Public Class Form_taxtype
         con1 = dg.itab(con1, 256, "taxtype", "", "code", 30, "编码", "textbox", "String", 6, 1, "", True, "", 18, False, False, True, True, "", False, 50, 40, True, False, True, True, "textbox", 20, 120, True)
         Return con1
     End Function
-    Private Sub Form_cs2_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
+    Private Sub Form_taxtype_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         dg.autocenter(Me)
     End Sub
     Public Sub load_datagrid2()
@@ -47,10 +47,10 @@ Public Class Form_taxtype
             Exit Sub
         End If
 
-        Dim son As New ServiceReference2.Service1Client
+        Dim client As New ServiceReference2.Service1Client
         Dim dt As DataTable
         Try
-            dt = son.GetIndustry(0)
+            dt = client.GetIndustry(0)
         Catch ex As Exception
 
             ' The inner exception, when present, usually holds the actual service or connection
@@ -62,7 +62,7 @@ Public Class Form_taxtype
             End If
             Exit Sub
         Finally
-            son.Abort()
+            client.Abort()
         End Try
         dg.cleatable(dat, "taxtype")
         For i As Integer = 0 To dt.Rows.Count - 1

@@ -66,7 +66,7 @@ Public Class Form_update
         End If
     End Sub
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_update_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dba = New DbBase(connstring)
         db1 = madectab("con")
         dg.info = db1

@@ -459,7 +459,7 @@ Partial Public Class Formmain
             RadioButton1.Visible = True
             RadioButton2.Visible = True
             ' The width only changes when the radio buttons change visibility, so repeated clicks
-            ' do not keep shrinking the box. ToolStripMenuItem3_Click gives the 100 back.
+            ' do not keep shrinking the box. cfind_Click gives the 100 back.
             TextBox7.Width -= 100
         End If
     End Sub
@@ -473,7 +473,7 @@ Partial Public Class Formmain
         Dim p As String
         Dim dds() As IO.DirectoryInfo
         Dim fp As String
-        ' Label10's text is the search mode flag. It is set to "文件夹搜索" by ToolStripMenuItem3_Click
+        ' Label10's text is the search mode flag. It is set to "文件夹搜索" by cfind_Click
         ' and to "文件搜索" by Button18_Click, so those strings must match exactly.
         If Label10.Text = "文件夹搜索" Then
             ' The text box is used as a wildcard pattern across all subfolders. Only the first
@@ -583,7 +583,7 @@ Partial Public Class Formmain
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cfind.Click
+    Private Sub cfind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cfind.Click
         Label10.Text = "文件夹搜索"
         Panel16.Visible = True
         If RadioButton1.Visible = True Then
@@ -593,14 +593,14 @@ Partial Public Class Formmain
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles copen_dir.Click
+    Private Sub copen_dir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles copen_dir.Click
         Dim str As String
         str = ListView1.Columns(0).Text
         str = str & "\" & ListView1.SelectedItems(0).SubItems(0).Text
         ' Process.Start on a folder path opens it in the shell's file window.
         Process.Start(str)
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Formmain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         dba = New DB.DbBase(connstring)
         SetBackColor(Color.White)
